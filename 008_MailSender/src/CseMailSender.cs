@@ -1,0 +1,905 @@
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Data;
+using System.Drawing;
+using System.Text;
+using System.Threading;
+using System.Windows.Forms;
+using System.Net;
+using System.Net.Mail;
+using System.Net.Mime;
+using System.IO;
+using iVesCnfg;
+using iVesCmpgnMngr;
+
+
+namespace MailSender
+{
+    public class CseMailSender : Form
+    {
+        private StatusStrip progressStatusStrip;
+        private ToolStripProgressBar toolStripProgressBar;
+        private Button goButton;
+        private Button stopButton;
+        private BackgroundWorker backgroundWorker;
+        private ToolStripStatusLabel toolStripStatusLabel;
+        private RichTextBox outputTextBox;
+        private SplitContainer splitCont1;
+        private SplitContainer splitCont2;
+        private WebBrowser Thumbnail;
+        private RichTextBox ConfirmBox;
+        private SmtpClient client;
+        private CampaignEvent MyCampaign;
+        private int requestedCount;
+        private int icn;
+        private string mailbody;
+        private MailCenterList mclist;
+        private DataTable MailList;
+        private AttachmentCollection mcAttachment;
+        private bool CancelProcess;
+        private string logtext;
+        private string AutoMode;
+        private Container components;
+        
+
+
+
+
+
+
+        private void AppendText(string emlst)
+        {
+           
+            // DoWork calls this from the worker thread, so the call is marshalled onto the UI
+            // thread. Invoke blocks the worker until the line has been appended.
+            if (this.outputTextBox.InvokeRequired)
+            {
+                AppendTextDelegate d = new AppendTextDelegate(AppendText);
+               
+                Invoke(d, emlst);
+            }
+            else
+            {
+                
+                // Matching is case-sensitive and the first hit wins, so "failed" and "**Completed
+                // List**" must be tested before the bare "**". Lines built as "Sent ok" or "email
+                // Sent ... Failed" match none of these and show in blue.
+                if (emlst.Contains("failed"))
+                {
+                    Color c = Color.Red;
+                    outputTextBox.SelectionColor = c;
+                }
+                else if (emlst.Contains("email sent"))
+                {
+                    Color c = Color.Black;
+                    outputTextBox.SelectionColor = c;
+                }
+                else if (emlst.Contains("**Completed List**"))
+                {
+                    Color c = Color.Green;
+                    outputTextBox.SelectionColor = c;
+                }
+                else if (emlst.Contains("**"))
+                {
+                    Color c = Color.Red;
+                    outputTextBox.SelectionColor = c;
+                }
+                else
+                {
+                    Color c = Color.Blue;
+                    outputTextBox.SelectionColor = c;
+                }
+                
+
+                this.outputTextBox.AppendText(emlst + Environment.NewLine);
+            }
+        }
+        
+
+
+
+        public CseMailSender()
+        {
+            
+        }
+
+        public CseMailSender(string cmpname, string cmpevent)
+        {
+
+            try
+            {
+
+                this.InitializeComponent();
+                this.Text = "caldaRel Mail Sender " + cmpevent;
+                MyCampaign = new CampaignEvent(cmpname, cmpevent);
+                mclist = new MailCenterList();
+
+                if (!File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList))
+                {
+                    MessageBox.Show("Cannot find " + MyCampaign.MailList + " File!", "caldaRel Mail Sender");
+                    Close();
+                }
+
+                MailList = mclist.GetRawList(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList);
+
+                this.mailbody = Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\Emails\" + MyCampaign.EmailFile;
+
+                if (!File.Exists(mailbody))
+                {
+                    MessageBox.Show("No Email File Found!" + "\n" + mailbody , "caldaRel Mail Sender");
+                    Close();
+                }
+
+
+                MailMessage mail = new MailMessage();
+                // This MailMessage exists only to own an AttachmentCollection. The files are
+                // loaded into it once, and the same Attachment objects are added to every per-row
+                // message in DoWork.
+                this.mcAttachment = mail.Attachments;
+
+                string[] fn = MyCampaign.Attachlist;
+
+                 if (fn.Length > 0)
+                 {
+                     
+                     attachlist(fn);
+                     
+
+                 }
+
+
+                // This is the denominator for progress and the "of N" counts.
+                requestedCount = MailList.Rows.Count;
+
+
+                    SmtpClient s1 = new SmtpClient(MyCampaign.MailServer.SMTP_Server);
+                    client = s1;
+
+                    s1.Port = MyCampaign.MailServer.Port;
+                    client.UseDefaultCredentials = true;
+                    mcAccount mccs = MyCampaign.MailServer;
+
+
+
+                    // Order matters here: assigning Credentials after UseDefaultCredentials = true
+                    // is what leaves the login ID and password in effect.
+                    client.Credentials = new NetworkCredential(mccs.LoginID, mccs.Password);
+
+                    client.SendCompleted += new SendCompletedEventHandler(this.SendCompletedCallback);
+                    this.AutoMode = MyCampaign.mode;
+
+                    this.icn = 1;
+
+
+				progressStatusStrip = new StatusStrip();
+				ToolStripProgressBar t1 = new ToolStripProgressBar();
+				toolStripProgressBar = t1;
+				(t1 as ToolStripControlHost).Enabled = false;
+				toolStripStatusLabel = new ToolStripStatusLabel();
+				progressStatusStrip.Items.Add(toolStripProgressBar);
+				progressStatusStrip.Items.Add(toolStripStatusLabel);
+
+                FlowLayoutPanel flowLayoutPanel1 = new FlowLayoutPanel();
+
+                flowLayoutPanel1.Height = 35;
+                flowLayoutPanel1.Dock = DockStyle.Bottom;
+
+                SplitContainer s2 = new SplitContainer();
+                this.splitCont1 = s2;
+                s2.Orientation = Orientation.Horizontal;
+                this.splitCont1.Dock = DockStyle.Fill;
+                this.splitCont1.SplitterDistance = 58;
+
+                SplitContainer s3 = new SplitContainer();
+                splitCont2 = s3;
+                s3.Orientation = Orientation.Vertical;
+                this.splitCont2.Dock = DockStyle.Fill;
+
+                RichTextBox r4 = new RichTextBox();
+                this.ConfirmBox = r4;
+                r4.ReadOnly = true;
+                this.ConfirmBox.Multiline = true;
+                this.ConfirmBox.Dock = DockStyle.Fill;
+
+
+                WebBrowser w5 = new WebBrowser();
+                this.Thumbnail = w5;
+                w5.AllowWebBrowserDrop = false;
+
+                this.Thumbnail.DocumentCompleted += new WebBrowserDocumentCompletedEventHandler(this.Thumbnail_DocumentCompleted);
+               
+                
+                this.splitCont2.Panel1.Controls.Add(this.ConfirmBox);
+                this.splitCont2.Panel2.Controls.Add(this.Thumbnail);
+                
+
+                this.splitCont2.SplitterDistance = 90;
+                this.splitCont1.Panel1.Controls.Add(this.splitCont2);
+
+                RichTextBox r6 = new RichTextBox();
+                outputTextBox = r6;
+                r6.ReadOnly = true;
+                this.outputTextBox.Height = 200;
+                this.outputTextBox.Width = 400;
+                outputTextBox.Dock = DockStyle.Top;
+                this.outputTextBox.Text = "Ready";
+				Color c2 = Color.White;
+				(outputTextBox as TextBoxBase).BackColor = c2;
+                
+
+
+                this.splitCont1.Panel2.Controls.Add(outputTextBox);
+
+                this.Controls.Add(splitCont1);
+
+                Button _Go = new Button();
+                goButton = _Go;
+                (_Go as ButtonBase).Text = "&Start";
+                this.goButton.Anchor = ((AnchorStyles)(AnchorStyles.Right));
+                this.goButton.Click += new System.EventHandler(this.button1_Click);
+                flowLayoutPanel1.Controls.Add(this.goButton);
+                Button _Stop = new Button();
+                this.stopButton = _Stop;
+                (_Stop as ButtonBase).Text = "&Close";
+                this.stopButton.Anchor = ((AnchorStyles)(AnchorStyles.Right));
+                this.stopButton.Click += new System.EventHandler(this.button2_Click);
+                flowLayoutPanel1.Controls.Add(this.stopButton);
+                this.Controls.Add(flowLayoutPanel1);
+
+                this.Controls.Add(progressStatusStrip);
+                BackgroundWorker _Background = new BackgroundWorker();
+                backgroundWorker = _Background;
+                _Background.WorkerReportsProgress = true;
+				backgroundWorker.DoWork += new System.ComponentModel.DoWorkEventHandler(this.backgroundWorker1_DoWork);
+				backgroundWorker.RunWorkerCompleted += new System.ComponentModel.RunWorkerCompletedEventHandler(this.backgroundWorker1_RunWorkerCompleted);
+				backgroundWorker.ProgressChanged += new System.ComponentModel.ProgressChangedEventHandler(this.backgroundWorker1_ProgressChanged);
+                StartPosition = FormStartPosition.CenterParent;
+                
+                
+                // With no title-bar close box, the buttons are the only way out, so every exit
+                // goes through button2_Click and its logging.
+                ControlBox = false;
+            }
+            catch
+            {
+                // Releases the partly built form before the exception reaches the caller.
+                Dispose();
+                throw;
+            }
+
+        }
+
+        private void DisposeComponents()
+        {
+            Container c3 = components;
+            if (c3 != null)
+            {
+                (c3 as IDisposable).Dispose();
+            }
+        }
+
+        protected override void Dispose(bool disposing)
+        {
+            if (disposing)
+            {
+                try
+                {
+                    DisposeComponents();
+                }
+                finally
+                {
+                    // The base disposal still runs if disposing the components throws.
+                    base.Dispose(true);
+                }
+            }
+            else
+            {
+                base.Dispose(false);
+            }
+        }
+
+        private void InitializeComponent()
+        {
+            ComponentResourceManager resources = new ComponentResourceManager(typeof(CseMailSender));
+            this.SuspendLayout();
+			SizeF s = new SizeF(6f, 13f);
+			AutoScaleDimensions = s;
+			this.AutoScaleMode = AutoScaleMode.Font;
+			Size s2 = new Size(438, 422);
+			ClientSize = s2;
+			FormBorderStyle = FormBorderStyle.FixedToolWindow;
+            this.Icon = ((System.Drawing.Icon)(resources.GetObject("$this.Icon")));
+			this.Name = "CseMailSender";
+			this.Text = "MailSender";
+			this.Load += new System.EventHandler(this.CseMailSender_Load);
+            this.ResumeLayout(false);
+            
+        }
+
+        // type guards
+        private bool IsSmtpException(Exception u)
+        {
+            return u is SmtpException;
+        }
+
+        private bool IsSmtpFailedRecipientException(Exception u)
+        {
+            return u is SmtpFailedRecipientException;
+        }
+
+        private void attachlist(string[] filenames)
+        {
+            for (int n = 0; n < filenames.Length; n++)
+            {
+                string fn = filenames[n];
+
+                if (File.Exists(fn))
+                {
+                    //attach the file onto the email program 
+                    Attachment data = new Attachment(fn);
+                    ContentDisposition disposition = data.ContentDisposition;
+                    disposition.CreationDate = File.GetCreationTime(fn);
+                    disposition.ModificationDate = File.GetLastWriteTime(fn);
+                    disposition.ReadDate = File.GetLastAccessTime(fn);
+                    disposition.FileName = Path.GetFileName(fn);
+                    mcAttachment.Add(data);
+
+                }
+               
+            }
+
+
+
+            
+        }
+
+       
+        private void CseMailSender_Load(object sender, EventArgs e)
+        {
+            CampaignEvent m = MyCampaign;
+
+            Color c3 = Color.Yellow;
+            (ConfirmBox as TextBoxBase).BackColor = c3;
+
+            ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
+
+                Color c4 = Color.Blue;
+                ConfirmBox.SelectionColor = c4;
+                ConfirmBox.SelectedText = "\tJOB TASK CONFIRMATION " + Environment.NewLine;
+
+                SetTitle();
+                ConfirmBox.SelectedText = "Campaign Info" + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Name: ";
+                SetText();
+                ConfirmBox.SelectedText = m.CampaignName + Environment.NewLine;
+
+                Color c5 = Color.DarkBlue;
+                ConfirmBox.SelectionColor = c5;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Event: ";
+                SetText();
+                ConfirmBox.SelectedText = m.EventName + Environment.NewLine;
+
+                SetTitle();
+                ConfirmBox.SelectedText = "Sender Info" + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Name: ";
+                SetText();
+                ConfirmBox.SelectedText = m.SenderName + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Email: ";
+                SetText();
+                ConfirmBox.SelectedText = m.MailServer.SendEmail + Environment.NewLine;
+
+                SetTitle();
+                ConfirmBox.SelectedText = "Email Settings" + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Subject: ";
+                SetText();
+                ConfirmBox.SelectedText = m.Subject + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - HTML File: ";
+                SetText();
+                ConfirmBox.SelectedText = m.EmailFile + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - List: ";
+                SetText();
+                ConfirmBox.SelectedText = m.MailList + Environment.NewLine;
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Count: ";
+                SetText();
+                ConfirmBox.SelectedText = MailList.Rows.Count + " emails to send." + Environment.NewLine;
+
+                // The estimate allows 3000 ms per address. Example: 250 rows is 750 s, or 12.5
+                // minutes.
+                double StimeMins = Math.Round((MailList.Rows.Count * 3000 * 0.001) / 60,2);
+                SetPrompt();
+                ConfirmBox.SelectedText = "   - Estimated Time: ";
+                SetText();
+                ConfirmBox.SelectedText = StimeMins + " minutes.";
+
+                
+
+
+            // The HTML file is read as UTF-16 (Encoding.Unicode); DoWork reads it the same way.
+            // Zooming waits for DocumentCompleted, because Body does not exist before then.
+            Thumbnail.DocumentText = iVes.SetMailTextField(File.ReadAllText(mailbody, Encoding.Unicode));
+
+            
+
+            // In automatic mode the run starts straight from Load, without waiting for the Start
+            // button.
+            if (AutoMode == "1")
+            {
+                StartEvent();
+                
+                
+            }
+            
+            Text = m.EventName + ", " + m.CampaignName + " - caldaRel Mail Sender";
+            
+        }
+
+        private void SetPrompt()
+        {
+            Color c6 = Color.DarkBlue;
+            ConfirmBox.SelectionColor = c6;
+            ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
+        }
+
+        private void SetText()
+        {
+            Color c7 = Color.DarkGreen;
+            ConfirmBox.SelectionColor = c7;
+            ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Regular);
+        }
+
+        private void SetTitle()
+        {
+            Color c8 = Color.Blue;
+            ConfirmBox.SelectionColor = c8;
+            ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
+        }
+
+        private void button1_Click(object sender, EventArgs e)
+        {
+            StartEvent();
+            
+        }
+
+        private void StartEvent()
+        {
+            goButton.Enabled = false;
+			(toolStripProgressBar as ToolStripControlHost).Enabled = true;
+
+            outputTextBox.Clear();
+
+            
+            stopButton.Text = "Cancel";
+
+            DateTime s = DateTime.Now;
+            CampaignEvent m = MyCampaign;
+
+            string tag = "~";
+            // Log fields are '~'-separated: campaign, event, time, "Started", row count, mode,
+            // "---".
+            string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Started~" + MailList.Rows.Count + "~" + SendMode() + "~" + "---";
+
+            
+            
+            this.logtext = LogList;
+            CampaignMethod.EventsLog(LogList);
+            RegisterCampaignEvent();
+
+            this.backgroundWorker.WorkerSupportsCancellation = true;
+            this.backgroundWorker.RunWorkerAsync();
+            
+        
+        }
+
+
+        private void RegisterCampaignEvent()
+        {
+            // MailID must contain a '-', otherwise m[1] throws. The part before the dash also
+            // fills mc_cs_name in the body.
+            string[] m = MyCampaign.MailID.Split('-');
+            CampaignMethod.CampaignUpdate(m[0], m[1], MyCampaign.Subject, 0);
+
+            //update mode
+            this.MyCampaign.mode = "0";
+            this.MyCampaign.Status = "running";
+            CampaignMethod.UpdateEvent(this.MyCampaign);
+        }
+
+        
+
+
+        private string SendMode()
+        {
+            string res;
+            res = "Manual";
+            if (this.AutoMode == "1")
+            {
+                res = "Automatic";
+            }
+
+            return res;
+        }
+
+        /// <summary>
+        /// The button caption doubles as the run state. "Cancel" means a run is in progress.
+        /// "Close" means a cancel was requested, and closing then logs a "Canceled" line. The
+        /// initial "&amp;Close" and the final "&amp;Finish" match neither, so they close without
+        /// logging.
+        /// </summary>
+        private void button2_Click(object sender, EventArgs e)
+        {
+            if (stopButton.Text == "Cancel")
+            {
+                stopButton.Text = "Close";
+                // CancelAsync alone does not stop the loop; CancelProcess is what DoWork checks.
+                this.backgroundWorker.CancelAsync();
+                CancelProcess = true;
+                this.backgroundWorker.ReportProgress(100, "Cancelling");
+
+                
+                DateTime s = DateTime.Now;
+                string tag = "~";
+                CampaignEvent m = MyCampaign;
+
+                string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Cancelling~" + 0 + "~" + SendMode() + "~" + "---";
+
+                logtext = LogList;
+                CampaignMethod.EventsLog(LogList);
+
+            }
+            else if (stopButton.Text == "Close")
+            {
+                CampaignEvent m = MyCampaign;
+
+                DateTime s = DateTime.Now;
+                string tag = "~";
+
+                string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Canceled~" + 0 + "~" + SendMode() + "~" + "---";
+
+                
+                logtext = LogList;
+                CampaignMethod.EventsLog(LogList);
+                
+                this.Close();
+                
+            }
+            else
+            {
+                
+                this.Close();
+                
+            }
+        }
+        private void SendCompletedCallback(object sender, AsyncCompletedEventArgs e)
+        {
+            string s = (string)e.UserState;
+
+            string ress;
+            if (e.Error != null)
+            {
+                ress = "error. " + s + " " + e.Error.ToString();
+            }
+            else
+            {
+                ress = "ok. " + s;
+            }
+
+            this.AppendText(ress);
+
+        }
+        
+
+        private void backgroundWorker1_DoWork(object sender, DoWorkEventArgs e)
+        {
+
+            // Reset on every run so that a previous cancel does not stop a new run.
+            CancelProcess = false;
+
+            int count = 0;
+
+            // Campaign-wide placeholders are replaced once, here, before the loop. Only
+            // {Recvr_Name} and {Recvr_Email} are replaced per row.
+            string mailcompose = iVes.BuildEmail(File.ReadAllText(mailbody, Encoding.Unicode));
+            
+            this.backgroundWorker.ReportProgress(0, "Working...");
+
+
+
+            //mailer define
+
+            mailcompose = mailcompose.Replace("mc_ms_id", MyCampaign.MailID);
+
+            //unsubscription
+
+            mailcompose = mailcompose.Replace("mc_cs_name", MyCampaign.MailID.Split('-')[0]);
+            mailcompose = mailcompose.Replace("cs_email_subject", MyCampaign.Subject);
+            mailcompose = mailcompose.Replace("&web_host;", MyCampaign.McWebHost);
+            
+                        
+            
+            int errcount = 0;
+
+
+            foreach (DataRow r1 in MailList.Rows)
+            {
+                // The loop checks this flag rather than CancellationPending, so a cancel takes
+                // effect only between messages.
+                if (CancelProcess)
+                {
+                    break;
+                }
+
+
+
+                MailMessage m1 = new MailMessage();
+                CampaignEvent m = MyCampaign;
+
+                // The sender is passed as one "Name<address>" string and parsed by MailAddress.
+                MailAddress from2 = new MailAddress(m.SenderName + "<" + m.MailServer.SendEmail + ">");
+                m1.From = from2;
+
+
+                if (mcAttachment != null)
+                {
+                    foreach (Attachment path in mcAttachment)
+                    {
+                        m1.Attachments.Add(path);
+                    }
+                }
+
+
+
+                // Column 1 may hold several addresses separated by ';', and each one goes to To. A
+                // blank cell leaves To empty, so the send throws and the row is counted as failed.
+                if (r1[1].ToString().Trim().Length > 0)
+                {
+                    string[] mails = r1[1].ToString().Split(';');
+
+                    for (int k = 0; k < mails.Length; k++)
+                    {
+                        string s = mails[k];
+                        MailAddress to = new MailAddress(s);
+                        m1.To.Add(to);
+                    }
+                }
+
+                // Column 1 is either "Name <user@host>" or a bare address. "Name <user@host>"
+                // gives the name "Name " (trailing space kept) and the email "user@host". A bare
+                // "user@host" gives the name "user" and the whole cell as the email.
+                string[] seg = r1[1].ToString().Split('<');
+
+                string comm;
+
+                if (seg.Length > 1)
+                {
+                    comm = mailcompose.Replace("{Recvr_Name}", seg[0]);
+                    
+                    string seg2 = seg[1].Replace(">", "");
+                    comm = comm.Replace("{Recvr_Email}", seg2);
+                }
+                else 
+                {
+                    string[] seg22 = r1[1].ToString().Split('@');
+                    comm = mailcompose.Replace("{Recvr_Name}", seg22[0]);
+
+                    comm = comm.Replace("{Recvr_Email}", r1[1].ToString());
+                }
+                
+                
+
+
+                m1.Body = comm;
+                m1.Subject = MyCampaign.Subject;
+                m1.IsBodyHtml = MyCampaign.IsHTML;
+                m1.Priority = (MailPriority)MyCampaign.Priority;
+
+                
+
+                count = count + 1;
+
+                // Example: row 3 of 12 gives ratio 0.25 and a progress value of 25. requestedCount
+                // is non-zero whenever the loop body runs.
+                float ratio = (float)count / (float)requestedCount;
+                int progressPercentage1 = (int)(ratio * 100);
+
+                try
+                {
+                    string res = SendMessage(m1);
+                    // This 2-second pause runs only when SendMessage returns; it is skipped when
+                    // it throws.
+                    Thread.Sleep(2000);
+                    
+                    if (res == "ok")
+                    {
+                        res = count + "-" + r1[1].ToString() + " Sent ok";
+                    }
+                    else
+                    {
+                        res = count + "-" + r1[1].ToString() + " " + res;
+                    }
+                    
+                    this.AppendText(res);
+                }
+                catch (Exception u)
+                {
+                    string ress = count + "-" + r1[1].ToString() + " failed " + u.Message;
+                    this.AppendText(ress);
+                    errcount = errcount + 1;
+                    
+                }
+
+                // Only exceptions that escape SendMessage increase errcount. Recipient failures
+                // caught inside SendMessage come back as a "failed-" string and still count as
+                // sent. Example: 2 errors after 8 rows gives ratio 0.25 and success 75.
+                ratio = (float)errcount / (float)count;
+                float success = 0;
+                success = (float)(100 - (ratio * 100));
+
+                string status = count + " of " + requestedCount + " Sent - " + errcount + " failed - " + success + " success";
+
+                this.backgroundWorker.ReportProgress(progressPercentage1, status);
+
+
+
+            }
+
+
+            if (CancelProcess)
+            {
+                this.backgroundWorker.ReportProgress(100, "Canceling!");
+            }
+            else
+            {
+                // With an empty list, count stays 0 and the float division gives NaN, which is
+                // then shown and written to the log.
+                float ratio = (float)errcount / (float)count;
+                float success = 0;
+                success = (float)(100 - (ratio * 100));
+
+                string rest = count + " of " + requestedCount + " email Sent - " + errcount + " Failed - " + success + " success";
+                this.AppendText(rest);
+
+                string tag = "~";
+                // This summary becomes the tail of the "completed" log line in RunWorkerCompleted.
+                // After a cancel, logtext still holds the "Cancelling" line from button2_Click,
+                // and that line is nested instead.
+                this.logtext = count + " of " + requestedCount + tag + errcount + tag + success + "%";
+                this.backgroundWorker.ReportProgress(100, "Complete!");
+            }
+
+
+            
+        }
+
+        private void backgroundWorker1_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
+        {
+            // Only exceptions that escape DoWork arrive here. Per-message failures are caught
+            // inside the loop.
+            if (IsSmtpException(e.Error))
+            {
+                this.outputTextBox.AppendText(Environment.NewLine + "**" + e.Error.Message + "**");
+                
+
+            }
+            else if (IsSmtpFailedRecipientException(e.Error))
+            {
+                this.outputTextBox.AppendText(Environment.NewLine + "**" + e.Error.Message + "**");
+            }
+            else
+            {
+                this.outputTextBox.AppendText(Environment.NewLine + "**Completed List**");
+            }
+
+            DateTime s = DateTime.Now;
+            string tag = "~";
+            CampaignEvent m = MyCampaign;
+
+            string LogList = m.CampaignName + tag + m.EventName + tag + s + "~completed~" + logtext;
+
+            logtext = LogList;
+
+            CampaignMethod.EventsLog(LogList);
+
+            
+            this.stopButton.Text = "&Finish";
+			(toolStripProgressBar as ToolStripControlHost).Enabled = false;
+            this.goButton.Enabled = false;
+            this.Text = "caldaRelMailer";
+
+            // The status becomes "sent" whenever the worker ends, including after a cancel or an
+            // error.
+            this.MyCampaign.Status = "sent";
+            CampaignMethod.UpdateEvent(this.MyCampaign);
+
+            if (this.AutoMode == "1")
+            {
+                // This runs on the UI thread, so the window stays frozen for 4 seconds before
+                // closing.
+                Thread.Sleep(4000);
+                this.Close();
+            }
+
+        }
+
+        private void backgroundWorker1_ProgressChanged(object sender, ProgressChangedEventArgs e)
+        {
+            
+
+            
+                // The values reported are always between 0 and 100.
+                this.toolStripProgressBar.Value = e.ProgressPercentage;
+                this.toolStripStatusLabel.Text = string.Concat("Processing ", e.UserState);
+
+                this.Text = "Mail Sender Progress: " + e.ProgressPercentage + "% - " + e.UserState ;
+                
+                
+                icn = 0;
+            
+        }
+        private string SendMessage(MailMessage mail)
+        {
+            //try to send
+
+
+            int fi;
+            string res = "";
+            try
+            {
+                
+                
+                client.Send(mail);
+                
+                               
+                res = "ok";
+
+            }
+            catch (SmtpFailedRecipientsException u)
+            {
+                // Each failed recipient adds its own "failed-" text, so the row is shown in red. A
+                // busy or unavailable mailbox adds a 5-second pause per recipient. Any other
+                // exception goes on to the catch in DoWork.
+                for (fi = 0; fi < u.InnerExceptions.Length; fi++)
+                {
+                    SmtpStatusCode s = u.InnerExceptions[fi].StatusCode;
+                    if (s == SmtpStatusCode.MailboxBusy || s == SmtpStatusCode.MailboxUnavailable)
+                    {
+                        res = res + "failed-" + u.InnerExceptions[fi];
+                        Thread.Sleep(5000);
+                        
+                    }
+                    else
+                    {
+                        res = res + "failed-" + u.InnerExceptions[fi];
+                        
+                    }
+                }
+            }
+
+            return res;
+        }
+
+       
+        private void Thumbnail_DocumentCompleted(object sender, WebBrowserDocumentCompletedEventArgs e)
+        {
+            ThumbNailZoom();
+        }
+
+        private void ThumbNailZoom()
+        {
+            HtmlElement body = Thumbnail.Document.Body;
+            // The preview is shrunk so that the whole message fits the small pane.
+            body.Style += ";zoom:24%";
+        }
+
+    }
+
+
+}

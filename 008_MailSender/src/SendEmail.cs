@@ -1,0 +1,108 @@
+using System;
+using System.Net;
+using System.Net.Mail;
+using System.ComponentModel;
+using veldeTecCnfg;
+using System.Threading;
+
+namespace MailSender
+{
+    /// <summary>
+    /// Sends messages through one SmtpClient built from the account's server and login.
+    /// </summary>
+    public class SendEmail: IDisposable
+    {
+        /// <summary>
+        /// The string for SendCompleted callback function
+        /// </summary>
+        protected static string mailSent;
+        SmtpClient client;
+        public SendEmail(mcAccount mhost)
+        {
+            client = new SmtpClient(mhost.SMTP_Server);
+            client.Credentials = new NetworkCredential(mhost.LoginID, mhost.Password);
+            client.SendCompleted += new
+              SendCompletedEventHandler(SendCompletedCallback);
+        }
+        /// <summary>
+        /// Runs when an asynchronous send finishes and writes the status to the static field, which
+        /// all instances share.
+        /// </summary>
+        protected static void SendCompletedCallback(object sender,
+                                           AsyncCompletedEventArgs e)
+        {
+            String token = (string)e.UserState;
+
+            if (e.Cancelled)
+            {
+                mailSent = string.Concat("canceled. ", token);
+            }
+            if (e.Error != null)
+            {
+                mailSent = string.Concat(string.Concat(string.Concat("error. ", token), " "), e.Error.ToString());
+            }
+            else
+            {
+                mailSent = string.Concat("ok. ", token);
+            }
+        }
+        /// <summary>
+        /// Send email to the recipients (support bulk emailing)
+        /// </summary>
+        /// <param name="mail">email message</param>
+        /// <returns>sending status</returns>
+        public string SendMessage(MailMessage mail)
+        {
+                int i;
+                SmtpFailedRecipientsException iRec = null;
+                SmtpStatusCode statusCode;
+                Exception iex = null;
+                string userState = "Sending emails";
+                try
+                {
+                    // SendAsync returns before delivery; its outcome reaches mailSent later
+                    // through SendCompletedCallback.
+                    client.SendAsync(mail, userState);
+                }
+                catch (SmtpFailedRecipientsException sfre)
+                {
+                    iRec = sfre;
+                    for (i = 0; i < iRec.InnerExceptions.Length; i++)
+                    {
+                        statusCode = iRec.InnerExceptions[i].StatusCode;
+                        if (statusCode == SmtpStatusCode.MailboxBusy ||
+                            statusCode == SmtpStatusCode.MailboxUnavailable)
+                        {
+                            // Busy or unavailable mailbox: wait five seconds, then resend the
+                            // whole message synchronously, once per such recipient.
+                            Thread.Sleep(5000);
+                            client.Send(mail);
+                        }
+                        else
+                        {
+                            // Other recipient failures are appended to the current status.
+                            mailSent += string.Concat("Message failed to ",
+                              iRec.InnerExceptions[i].ToString());
+                        }
+                    }
+                }
+                catch (Exception ex)
+                {
+                    iex = ex;
+                    mailSent += "Message Error";
+                    string tmp = iex.ToString();
+                }
+                // Holds whatever status was last written, by this or an earlier send.
+                return mailSent;
+        } //end SendMessage()
+
+        protected virtual void Dispose(bool disposing)
+        {
+        }
+        public void Dispose()
+        {
+            Dispose(true);
+            GC.SuppressFinalize(this);
+        }
+    }
+}
