@@ -12,7 +12,7 @@ namespace TrackingApp
         {
             // The key path ends in the version, and the version is also the value name read below,
             // so the link must sit under a value named after the version itself.
-            string lregkey = "\\SOFTWARE\\Digital River\\SoftwarePassport\\" + publisher + "\\" + appName + "\\" + appVer;
+            string lregkey = "SOFTWARE\\Digital River\\SoftwarePassport\\" + publisher + "\\" + appName + "\\" + appVer;
             string lbuyurl = (string)ReadRegistry(Registry.LocalMachine, lregkey, appVer);
             // A null from the machine-wide read covers a missing key, a missing value or a read
             // error alike.

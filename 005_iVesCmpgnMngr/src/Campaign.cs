@@ -335,7 +335,7 @@ namespace iVesCmpgnMngr
         public static List<Campaign> Campaigns()
         {
             List<Campaign> events = new List<Campaign>();
-            string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\caldaRelMailer\\Campaigns";
+            string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
             if (Directory.Exists(lcn))
             {
                 // EventsLog.txt shares this folder but does not match the *.mcc filter.
@@ -358,9 +358,7 @@ namespace iVesCmpgnMngr
                         evnlst.LaunchTime = evnt[4];
                         evnlst.Status = evnt[5];
                         evnlst.mode = evnt[6];
-                        // The stored server ID is passed minus one, so a stored 3 asks
-                        // getMailServer for 2.
-                        evnlst.MailServer = iVesSettings.getMailServer(int.Parse(evnt[7].ToString())-1);
+                        evnlst.MailServer = iVesSettings.getMailServer(int.Parse(evnt[7].ToString()));
                         evnlst.SenderName = evnt[8];
                         evnlst.Subject = evnt[9];
                         evnlst.MailID = evnt[10];
@@ -447,7 +445,7 @@ namespace iVesCmpgnMngr
         {
             if (txt.Length > 0)
             {
-                string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\caldaRelMailer\\Campaigns";
+                string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
                 if (!Directory.Exists(lcn))
                 {
                     Directory.CreateDirectory(lcn);

@@ -71,7 +71,7 @@ namespace iVesCmpgnMngr
         }
         public static string UpdateTextField(List<MailTextField> txtflds)
         {
-            string cnfgfile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\CaldarelMailer\\TextField.ini";
+            string cnfgfile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer\\TextField.ini";
             try
             {
                 StreamWriter wrtr = File.CreateText(cnfgfile);

@@ -119,7 +119,7 @@ Partial Public Class mailallclients
                         Dim response As DialogResult
                         response = CreateNewMail.ShowDialog
                         If response = Windows.Forms.DialogResult.OK Then
-                            MailBody.LoadFile(CreateNewMail.TempFile, RichTextBoxStreamType.UnicodePlainText)
+                            MailBody.Text = IO.File.ReadAllText(CreateNewMail.TempFile, System.Text.Encoding.Unicode)
                             HighlightIns()
                             WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
                             newsave(False)
@@ -135,7 +135,7 @@ Partial Public Class mailallclients
             Next
         Else
             _mailfile = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\caldaRelMailer\Campaigns\Emails\untitled.htm"
-            MailBody.LoadFile(Application.StartupPath & "\templates\blanks\a-empty.htm", RichTextBoxStreamType.UnicodePlainText)
+            MailBody.Text = IO.File.ReadAllText(Application.StartupPath & "\templates\blanks\a-empty.htm", System.Text.Encoding.Unicode)
             HighlightIns()
             WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
             newsave(False)
@@ -149,7 +149,7 @@ Partial Public Class mailallclients
 
         btnInsertCode.DropDownItems.Add(InsertMailTextField())
 
-        Dim ivu As New cynefen.caldaRelULA(Me.CompanyName, "caldaRel Mailer", My.Settings.ProductCode)
+        Dim ivu As New cynefen.caldaRelULA(My.Application.Info.CompanyName, "caldaRel Mailer", My.Settings.ProductCode)
         btnBuy.Visible = Not ivu.isActivated
 
         ' The trial check runs after the content is loaded. Cancelling activation closes the form

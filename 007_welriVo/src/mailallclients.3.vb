@@ -37,12 +37,12 @@ Partial Public Class mailallclients
         If LCase(ext) = ".htm" Or LCase(ext) = ".html" Then
             ' HTML is loaded as plain Unicode text so the tags stay visible and editable as
             ' source.
-            MailBody.LoadFile(_mailfile, RichTextBoxStreamType.UnicodePlainText)
+            MailBody.Text = IO.File.ReadAllText(_mailfile, System.Text.Encoding.Unicode)
             SetMailHTML(True)
             SplitContainer6.Panel2Collapsed = False
             Call HighlightIns()
             WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
-            ' LoadFile raises TextChanged, which calls newsave(True). newsave(False) must
+            ' Loading raises TextChanged, which calls newsave(True). newsave(False) must
             ' therefore come after loading so the fresh file is not marked as changed.
             newsave(False)
         ElseIf LCase(ext) = ".rtf" Then
@@ -160,7 +160,7 @@ Partial Public Class mailallclients
         _mailfile = OpenFileDialog1.FileName
         Dim ext = Path.GetExtension(_mailfile)
         If LCase(ext) = ".htm" Or LCase(ext) = ".html" Then
-            MailBody.LoadFile(_mailfile, RichTextBoxStreamType.UnicodePlainText)
+            MailBody.Text = IO.File.ReadAllText(_mailfile, System.Text.Encoding.Unicode)
             SetMailHTML(True)
             SplitContainer6.Panel2Collapsed = False
             Call HighlightIns()
@@ -205,7 +205,7 @@ Partial Public Class mailallclients
         If _MailHTML Then
             Dim _createmail = CreateNewMail.ShowDialog
             If _createmail = Windows.Forms.DialogResult.OK Then
-                MailBody.LoadFile(CreateNewMail.TempFile, RichTextBoxStreamType.UnicodePlainText)
+                MailBody.Text = IO.File.ReadAllText(CreateNewMail.TempFile, System.Text.Encoding.Unicode)
                 Call HighlightIns()
                 WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
                 newsave(False)
@@ -326,9 +326,8 @@ Partial Public Class mailallclients
                 If findDialog.RadioButtonDown.Checked Then
                     MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase)
                 Else
-                    ' The flags are distinct bits, so adding them combines them the same way as
-                    ' Or.
-                    MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase + RichTextBoxFinds.Reverse)
+                    ' The flags are distinct bits, combined with Or.
+                    MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
                 End If
             Else
                 If findDialog.RadioButtonDown.Checked Then
@@ -350,7 +349,7 @@ Partial Public Class mailallclients
                 ' from being found again.
                 MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
             Else
-                MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase + RichTextBoxFinds.Reverse)
+                MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
             End If
         Else
             If findDialog.RadioButtonDown.Checked Then
@@ -368,7 +367,7 @@ Partial Public Class mailallclients
             If FindReplace.RadioButtonDown.Checked Then
                 MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
             Else
-                MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase + RichTextBoxFinds.Reverse)
+                MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
             End If
         Else
             If FindReplace.RadioButtonDown.Checked Then

@@ -163,7 +163,7 @@ Partial Public Class mailallclients
     ''' <summary>
     ''' Get tag if selected is within a tag.
     ''' </summary>
-    Public Sub GetSelectedTag()
+    Public Function GetSelectedTag() As String
         Me.SelectContentsToolStripMenuItem.Enabled = False
         Me.TagInnerText.Text = ""
         Me.TagInnerText.Enabled = False
@@ -183,13 +183,13 @@ Partial Public Class mailallclients
                 tfin = lt
             End If
         ElseIf lt < 0 Then
-            Exit Sub
+            Exit Function
         End If
 
         ' A caret on a closing tag leaves the menus as reset above.
         Dim cle As Integer = MailBody.Text.IndexOf("</", lt)
         If cle = tfin Then
-            Exit Sub
+            Exit Function
         End If
 
         If lt = tfin Then
@@ -302,7 +302,8 @@ Partial Public Class mailallclients
             End If
         End If
 
-    End Sub
+        Return MailBody.SelectedText
+    End Function
 
 
     Public Function SetTagProperty(ByVal stp As HTMLTag, pname As String, ByVal nvalue As String) As HTMLTag

@@ -41,6 +41,7 @@ namespace MailSender
         private string logtext;
         private string AutoMode;
         private Container components;
+        private delegate void AppendTextDelegate(string emlst);
         
 
 
@@ -157,13 +158,10 @@ namespace MailSender
                     client = s1;
 
                     s1.Port = MyCampaign.MailServer.Port;
-                    client.UseDefaultCredentials = true;
                     mcAccount mccs = MyCampaign.MailServer;
 
 
 
-                    // Order matters here: assigning Credentials after UseDefaultCredentials = true
-                    // is what leaves the login ID and password in effect.
                     client.Credentials = new NetworkCredential(mccs.LoginID, mccs.Password);
 
                     client.SendCompleted += new SendCompletedEventHandler(this.SendCompletedCallback);

@@ -2,7 +2,7 @@ using System;
 using System.Net;
 using System.Net.Mail;
 using System.ComponentModel;
-using veldeTecCnfg;
+using iVesCnfg;
 using System.Threading;
 
 namespace MailSender
