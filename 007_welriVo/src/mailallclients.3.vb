@@ -321,61 +321,68 @@ Partial Public Class mailallclients
 
         findDialog.FindText.Text = MailBody.SelectedText
         Dim _find = findDialog.ShowDialog
+        Dim found As Integer = -1
         If _find = Windows.Forms.DialogResult.OK Then
             If findDialog.CheckBox1.Checked Then
                 If findDialog.RadioButtonDown.Checked Then
-                    MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase)
+                    found = MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase)
                 Else
                     ' The flags are distinct bits, combined with Or.
-                    MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
+                    found = MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
                 End If
             Else
                 If findDialog.RadioButtonDown.Checked Then
-                    MailBody.Find(findDialog.FindText.Text)
+                    found = MailBody.Find(findDialog.FindText.Text)
                 Else
-                    MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.Reverse)
+                    found = MailBody.Find(findDialog.FindText.Text, RichTextBoxFinds.Reverse)
                 End If
             End If
         End If
-
+        ' Find returns the match's index; selecting it here does not depend on Find highlighting it.
+        If found > -1 Then MailBody.Select(found, findDialog.FindText.Text.Length)
 
     End Sub
 
     Public Sub goFindNext()
 
+        Dim found As Integer
         If findDialog.CheckBox1.Checked Then
             If findDialog.RadioButtonDown.Checked Then
                 ' Searching from the end of the current selection keeps the match already selected
                 ' from being found again.
-                MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
+                found = MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
             Else
-                MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
+                ' Up searches the text before the current selection, from its end.
+                found = MailBody.Find(findDialog.FindText.Text, 0, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
             End If
         Else
             If findDialog.RadioButtonDown.Checked Then
-                MailBody.Find(findDialog.FindText.Text)
+                found = MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.None)
             Else
-                MailBody.Find(findDialog.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.Reverse)
+                found = MailBody.Find(findDialog.FindText.Text, 0, MailBody.SelectionStart, RichTextBoxFinds.Reverse)
             End If
         End If
+        If found > -1 Then MailBody.Select(found, findDialog.FindText.Text.Length)
 
     End Sub
 
     Public Sub frtext()
 
+        Dim found As Integer
         If FindReplace.CheckBox1.Checked Then
             If FindReplace.RadioButtonDown.Checked Then
-                MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
+                found = MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.MatchCase)
             Else
-                MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
+                found = MailBody.Find(FindReplace.FindText.Text, 0, MailBody.SelectionStart, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.Reverse)
             End If
         Else
             If FindReplace.RadioButtonDown.Checked Then
-                MailBody.Find(FindReplace.FindText.Text)
+                found = MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart + MailBody.SelectionLength, RichTextBoxFinds.None)
             Else
-                MailBody.Find(FindReplace.FindText.Text, MailBody.SelectionStart, RichTextBoxFinds.Reverse)
+                found = MailBody.Find(FindReplace.FindText.Text, 0, MailBody.SelectionStart, RichTextBoxFinds.Reverse)
             End If
         End If
+        If found > -1 Then MailBody.Select(found, FindReplace.FindText.Text.Length)
 
     End Sub
 

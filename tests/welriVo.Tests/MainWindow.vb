@@ -9,7 +9,7 @@ Imports welriVo
 ''' The main window as the program makes it: its default instance, shown, with its own Subs and
 ''' handlers called.
 ''' </summary>
-Public Class MainWindowTests
+Public MustInherit Class MainWindow
     Implements IDisposable
 
     Protected main As mailallclients
@@ -32,14 +32,20 @@ Public Class MainWindowTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If main IsNot Nothing Then main.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub StartLoadsTheBlankTemplateAndShowsBuy()
-        StartWith()
-        Assert.Equal(File.ReadAllText("templates/blanks/a-empty.htm", Encoding.Unicode), main.MailBody.Text)
-        Assert.True(main.btnBuy.Visible)
-        Assert.False(main.btnSave.Enabled)
+        ' Mono leaves the controls of tool strip hosts, and the dialogs, to their finalizers, which
+        ' fail while the test domain unloads; they are disposed here, on the windows' thread, with
+        ' the message boxes and file dialogs that the test answered.
+        For Each f As Form In Answer.Answered
+            f.Dispose()
+        Next
+        Answer.Answered.Clear()
+        If main IsNot Nothing Then
+            For Each host As ToolStripControlHost In {main.TextZoom, main.headinglist, main.cssstyles, main.TagInnerText}
+                host.Control.Dispose()
+            Next
+        End If
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
     End Sub
 End Class

@@ -1,0 +1,51 @@
+Imports System.Text
+Imports Backend.Tests
+Imports welriVo
+
+Public Class StartTests
+    Inherits MainWindow
+
+    <Fact>
+    Public Sub StartLoadsTheBlankTemplateAndShowsBuy()
+        StartWith()
+        Assert.Equal(File.ReadAllText("templates/blanks/a-empty.htm", Encoding.Unicode), main.MailBody.Text)
+        Assert.True(main.btnBuy.Visible)
+        Assert.False(main.btnSave.Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub AMailOpenedKeepsItsFieldsAndSavesAsUtf16()
+        Dim dir = Path.Combine(Path.GetTempPath(), "mails")
+        Directory.CreateDirectory(dir)
+        Dim mail = Path.Combine(dir, "offer.htm")
+        Dim body = "<html>" & vbCrLf & "<body>" & vbCrLf & "<p>Dear {Recvr_Name}, from {Send_Name}</p>" & vbCrLf & "</body>" & vbCrLf & "</html>"
+        File.WriteAllText(mail, body, Encoding.Unicode)
+        StartWith(mail)
+        Assert.Equal(body, main.MailBody.Text)
+        Assert.False(main.btnSave.Enabled)
+
+        Dim copy = Path.Combine(dir, "copy.htm")
+        File.Delete(copy)
+        Answer.NextWindow(Sub(f)
+                              For Each c As Control In Answer.AllControls(f)
+                                  If TypeOf c Is ComboBox OrElse (TypeOf c Is TextBox AndAlso c.Visible) Then c.Text = copy
+                              Next
+                              Answer.Click(f, "Save")
+                          End Sub)
+        main.MailBody.Select(0, 0)
+        main.MailBody.SelectedText = "<!-- edited -->"
+        Assert.True(main.btnSave.Enabled)
+        main.SaveAsToolStripMenuItem.PerformClick()
+        Assert.Equal(Lf("<!-- edited -->" & body), Lf(File.ReadAllText(copy, Encoding.Unicode)))
+        Assert.Equal(copy, main.MailFileName)
+        Assert.False(main.btnSave.Enabled)
+
+        main.MailBody.SelectedText = "<!-- again -->"
+        main.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal(Lf("<!-- edited --><!-- again -->" & body), Lf(File.ReadAllText(copy, Encoding.Unicode)))
+    End Sub
+
+    Private Function Lf(ByVal text As String) As String
+        Return text.Replace(vbCrLf, vbLf)
+    End Function
+End Class
