@@ -64,6 +64,7 @@ Partial Class FindReplace
         Me.CheckBox1.AutoSize = True
         Me.CheckBox1.Location = New System.Drawing.Point(15, 75)
         Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(100, 17)
         Me.CheckBox1.TabIndex = 1
         Me.CheckBox1.Text = "Match case"
         '
@@ -72,6 +73,7 @@ Partial Class FindReplace
         Me.RadioButtonUp.AutoSize = True
         Me.RadioButtonUp.Location = New System.Drawing.Point(130, 75)
         Me.RadioButtonUp.Name = "RadioButtonUp"
+        Me.RadioButtonUp.Size = New System.Drawing.Size(50, 17)
         Me.RadioButtonUp.TabIndex = 2
         Me.RadioButtonUp.Text = "Up"
         '
@@ -81,6 +83,7 @@ Partial Class FindReplace
         Me.RadioButtonDown.Checked = True
         Me.RadioButtonDown.Location = New System.Drawing.Point(190, 75)
         Me.RadioButtonDown.Name = "RadioButtonDown"
+        Me.RadioButtonDown.Size = New System.Drawing.Size(60, 17)
         Me.RadioButtonDown.TabIndex = 3
         Me.RadioButtonDown.Text = "Down"
         '

@@ -47,6 +47,7 @@ Partial Class findDialog
         Me.CheckBox1.AutoSize = True
         Me.CheckBox1.Location = New System.Drawing.Point(15, 45)
         Me.CheckBox1.Name = "CheckBox1"
+        Me.CheckBox1.Size = New System.Drawing.Size(100, 17)
         Me.CheckBox1.TabIndex = 1
         Me.CheckBox1.Text = "Match case"
         '
@@ -55,6 +56,7 @@ Partial Class findDialog
         Me.RadioButtonUp.AutoSize = True
         Me.RadioButtonUp.Location = New System.Drawing.Point(130, 45)
         Me.RadioButtonUp.Name = "RadioButtonUp"
+        Me.RadioButtonUp.Size = New System.Drawing.Size(50, 17)
         Me.RadioButtonUp.TabIndex = 2
         Me.RadioButtonUp.Text = "Up"
         '
@@ -64,6 +66,7 @@ Partial Class findDialog
         Me.RadioButtonDown.Checked = True
         Me.RadioButtonDown.Location = New System.Drawing.Point(190, 45)
         Me.RadioButtonDown.Name = "RadioButtonDown"
+        Me.RadioButtonDown.Size = New System.Drawing.Size(60, 17)
         Me.RadioButtonDown.TabIndex = 3
         Me.RadioButtonDown.Text = "Down"
         '

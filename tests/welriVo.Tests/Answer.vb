@@ -8,17 +8,17 @@
 Public Module Answer
     Public ReadOnly Answered As New List(Of Form)
 
-    Public Sub NextWindow(ByVal act As Action(Of Form))
+    Public Sub NextWindow(Of T As Form)(ByVal act As Action(Of T))
         Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not before.Contains(f) AndAlso f.Visible Then
+                    If TypeOf f Is T AndAlso Not before.Contains(f) AndAlso f.Visible Then
                         timer.Stop()
                         timer.Dispose()
                         Answered.Add(f)
-                        act(f)
+                        act(DirectCast(f, T))
                         Exit For
                     End If
                 Next

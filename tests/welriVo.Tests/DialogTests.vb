@@ -16,8 +16,7 @@ Public Class DialogTests
     ''' Find with the dialog's answers, then Find next with the values last entered.
     ''' </summary>
     Private Sub FindThenNext(ByVal matchCase As Boolean, ByVal down As Boolean, ByVal first As Integer, ByVal nextOne As Integer)
-        Answer.NextWindow(Sub(f)
-                              Dim d = DirectCast(f, findDialog)
+        Answer.NextWindow(Of findDialog)(Sub(d)
                               d.FindText.Text = "Offer"
                               d.CheckBox1.Checked = matchCase
                               d.RadioButtonDown.Checked = down
@@ -45,8 +44,7 @@ Public Class DialogTests
     Public Sub ReplaceReplacesTheFoundText()
         StartWith()
         Type("<p>Dear friend, dear reader</p>")
-        Answer.NextWindow(Sub(f)
-                              Dim d = DirectCast(f, FindReplace)
+        Answer.NextWindow(Of FindReplace)(Sub(d)
                               d.FindText.Text = "dear"
                               d.CheckBox1.Checked = True
                               d.ReplaceText.Text = "kind"
@@ -54,7 +52,7 @@ Public Class DialogTests
                           End Sub)
         main.ReplaceToolStripMenuItem.PerformClick()
         Assert.Equal(16, main.MailBody.SelectionStart)
-        Answer.NextWindow(Sub(f) DirectCast(f, FindReplace).Replace_Button.PerformClick())
+        Answer.NextWindow(Of FindReplace)(Sub(d) d.Replace_Button.PerformClick())
         main.ReplaceToolStripMenuItem.PerformClick()
         Assert.Equal("<p>Dear friend, kind reader</p>", main.MailBody.Text)
     End Sub
@@ -65,11 +63,10 @@ Public Class DialogTests
         Dim registration = "Software\caldaRel\caldaRel Mailer\Registration"
         For Each key In {"12-34", "0123-4567-89AB-CDEF"}
             Dim messages As New List(Of String)
-            Answer.NextWindow(Sub(f)
-                                  Dim d = DirectCast(f, ActivationForm)
+            Answer.NextWindow(Of ActivationForm)(Sub(d)
                                   d.tbName.Text = "Ann Lee"
                                   d.tbKey.Text = key
-                                  Answer.NextWindow(Sub(box)
+                                  Answer.NextWindow(Of Form)(Sub(box)
                                                         messages.Add(box.Text)
                                                         Answer.Click(box, "OK")
                                                         d.Cancel_Button.PerformClick()

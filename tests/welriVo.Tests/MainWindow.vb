@@ -3,6 +3,7 @@ Imports System.Reflection
 Imports System.Text
 Imports Backend.Tests
 Imports Microsoft.VisualBasic.ApplicationServices
+Imports Microsoft.Win32
 Imports welriVo
 
 ''' <summary>
@@ -15,6 +16,7 @@ Public MustInherit Class MainWindow
     Protected main As mailallclients
 
     Public Sub New()
+        Registry.CurrentUser.DeleteSubKeyTree("Software\caldaRel\caldaRel Mailer", False)
         Home.Install()
         Home.WorkInOutputFolder()
     End Sub

@@ -14,6 +14,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub AnExpiredTrialOpensTheActivationDialogAndCancelClosesTheProgram()
+        cynefen.TriKey.SetDate("caldaRel", "caldaRel Mailer", DateTime.Today.AddDays(-31).ToShortDateString())
+        Dim asked As Boolean
+        Answer.NextWindow(Of ActivationForm)(Sub(d)
+                                                 asked = True
+                                                 d.Cancel_Button.PerformClick()
+                                             End Sub)
+        StartWith()
+        Assert.True(asked)
+        Assert.True(main.IsDisposed)
+    End Sub
+
+    <Fact>
     Public Sub AMailOpenedKeepsItsFieldsAndSavesAsUtf16()
         Dim dir = Path.Combine(Path.GetTempPath(), "mails")
         Directory.CreateDirectory(dir)
@@ -26,7 +39,7 @@ Public Class StartTests
 
         Dim copy = Path.Combine(dir, "copy.htm")
         File.Delete(copy)
-        Answer.NextWindow(Sub(f)
+        Answer.NextWindow(Of Form)(Sub(f)
                               For Each c As Control In Answer.AllControls(f)
                                   If TypeOf c Is ComboBox OrElse (TypeOf c Is TextBox AndAlso c.Visible) Then c.Text = copy
                               Next
