@@ -649,6 +649,8 @@ namespace MailSender
                 {
                     foreach (Attachment path in mcAttachment)
                     {
+                        // The same attachment goes with every message: its file is read again from the start.
+                        path.ContentStream.Position = 0;
                         m1.Attachments.Add(path);
                     }
                 }

@@ -62,7 +62,7 @@ namespace Backend.Tests
                 Assert.Contains("Subject: Winter offer", received);
                 Assert.Contains("Dear cy at cy@example.com, Ann Lee writes: Winter offer (Shop-12)", received);
                 Assert.Contains("Dear bob at bob@example.org, Ann Lee writes: Winter offer (Shop-12)", received);
-                Assert.Contains("filename=price.txt", received);
+                Assert.Equal(2, LocalServer.Occurrences(received, Convert.ToBase64String(Encoding.ASCII.GetBytes("price list"))));
             }
             DataTable log = CampaignMethod.ReadEventLog();
             Assert.Equal(new[] { "Started", "completed" }, log.Rows.Cast<DataRow>().Select(r => r["Status"]));
