@@ -188,9 +188,8 @@ Public Class BannerHTML
             Dim response As FtpWebResponse
             response = DirectCast(reqFTP.GetResponse, FtpWebResponse)
             Dim respones As String = response.StatusDescription
-            ' Success is judged only by the word "successful" in the server's status text. Any
-            ' other wording is treated as a failure even if the server did rename the file.
-            If respones.Contains("successful") Then
+            ' Success is judged by the server's reply code 250, whatever its wording.
+            If response.StatusCode = FtpStatusCode.FileActionOK Then
                 StatMsg(respones + Environment.NewLine, Color.Blue)
             Else
                 StatMsg(respones + Environment.NewLine, Color.Red)
