@@ -9,6 +9,9 @@ dotnet build Backend.sln || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48"
 export MONO_IOMAP=all
+# The stand-ins of the external programs, as the README's start command finds them.
+PATH="$PWD/stubs:$PATH"
+export PATH
 HOME=$(mktemp -d)
 export HOME
 passed=0

@@ -125,10 +125,10 @@ Public Class CreateNewMail
         Dim tPath As String = Application.StartupPath & "\Templates\"
         If TreeView1.SelectedNode.Level = 2 Then
             tPath = tPath & TreeView1.SelectedNode.Text & "\" & TmplName.Text
-            Process.Start("IExplore.exe", tPath)
+            Process.Start("IExplore.exe", New Uri(tPath).LocalPath)
         ElseIf (TreeView1.SelectedNode.Level = 1) AndAlso (ListView1.SelectedIndices.Count > 0) Then
             tPath = tPath & ListView1.SelectedItems(0).SubItems(1).Text & "\" & TmplName.Text
-            Process.Start("IExplore.exe", tPath)
+            Process.Start("IExplore.exe", New Uri(tPath).LocalPath)
         End If
     End Sub
 
@@ -255,9 +255,9 @@ Public Class CreateNewMail
     Private Sub InternetExplorerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InternetExplorerToolStripMenuItem.Click
         If ListView1.SelectedIndices.Count > 0 Then
             If TreeView1.SelectedNode.Level = 2 Then
-                Call System.Diagnostics.Process.Start("IExplore.exe", String.Concat(Application.StartupPath, "\Templates\", TreeView1.SelectedNode.Text, "\", ListView1.SelectedItems(0).SubItems(1).Text))
+                Call System.Diagnostics.Process.Start("IExplore.exe", New Uri(String.Concat(Application.StartupPath, "\Templates\", TreeView1.SelectedNode.Text, "\", ListView1.SelectedItems(0).SubItems(1).Text)).LocalPath)
             ElseIf TreeView1.SelectedNode.Level = 1 Then
-                Call System.Diagnostics.Process.Start("IExplore.exe", String.Concat(Application.StartupPath, "\Templates\", Me.ListView1.SelectedItems(0).SubItems(1).Text, "\", Me.ListView1.SelectedItems(0).Text, ".htm"))
+                Call System.Diagnostics.Process.Start("IExplore.exe", New Uri(String.Concat(Application.StartupPath, "\Templates\", Me.ListView1.SelectedItems(0).SubItems(1).Text, "\", Me.ListView1.SelectedItems(0).Text, ".htm")).LocalPath)
             End If
         End If
     End Sub

@@ -293,7 +293,7 @@ Partial Public Class mailallclients
         If Not Directory.Exists("Temp") Then Directory.CreateDirectory("Temp")
         File.WriteAllText("Temp\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
 
-        Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile)))
+        Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", New Uri(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile)).LocalPath))
         procStart.EnableRaisingEvents = True
         AddHandler procStart.Exited, AddressOf pc_Exited 'hook up the exited event
         appslist.Add(procStart)
