@@ -137,7 +137,8 @@ Public Class CreateNewMail
     End Sub
 
     Private Sub ListView1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListView1.SelectedIndexChanged
-        If ListView1.SelectedIndices.Count > 0 Then
+        ' Shown again, the dialog makes its list anew before its tree has a selected folder.
+        If ListView1.SelectedIndices.Count > 0 AndAlso TreeView1.SelectedNode IsNot Nothing Then
             If TreeView1.SelectedNode.Level = 2 Then
                 Dim value As String = ListView1.SelectedItems(0).SubItems(1).Text
                 SelectTemplate(value)

@@ -143,7 +143,7 @@ Partial Public Class mailallclients
         Do
             ' This selects the text from after each ">" up to the next "<". Only runs longer than
             ' one character after trimming turn black. Runs starting with "[" are left for the
-            ' placeholder pass. The loop ends when no "<" follows.
+            ' placeholder pass. The loop ends when no ">" or "<" follows.
             ix = rb.Text.IndexOf(">", tmpix)
             If ix > 0 Then
                 ix = ix + 1
@@ -158,7 +158,7 @@ Partial Public Class mailallclients
                     End If
                 End If
             End If
-        Loop Until (tmpix < 0)
+        Loop Until (ix < 0 Or tmpix < 0)
 
         'HilightScriptTags
         tmpix = 0
