@@ -213,7 +213,9 @@ Partial Public Class mailallclients
                 Me.RowToolStripMenuItem.Enabled = False
                 Me.ColumnToolStripMenuItem.Enabled = False
                 Dim i As Integer = 0
-                jk = tstart
+                ' One before the end of the opening tag, so that a same-name tag right after it
+                ' is found by the search from jk + 1.
+                jk = tstart - 1
                 ' This pairs the opening tag with its closing tag. When another same-name opening
                 ' lies between the search point and the next closing tag, i is raised and the
                 ' search moves to it. A closing tag met while i > 0 is skipped by lowering i. Only
