@@ -59,7 +59,7 @@ Partial Public Class mailallclients
         With Me.MailBody
             ' Numbering starts at 1, so the initial txt & 0 is never returned. The search starts
             ' after "<body", or at 0 when there is no body tag. For example, if "Label1" and
-            ' "Label2" both occur as whole, case-sensitive words, the result is "Label3".
+            ' "Label2" both occur as quoted values, case-sensitive, the result is "Label3".
             Do
                 Dim jx As Integer = .Text.IndexOf("<body")
                 ifEx = False
@@ -68,7 +68,8 @@ Partial Public Class mailallclients
                 Do
                     ' Find returns -1 when there is no match, which ends the inner loop. A match
                     ' at index 0 does not mark the name as taken.
-                    jx = .Find(idname, jx + 1, RichTextBoxFinds.WholeWord Or RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
+                    ' The quotes bound the name, as ids are written; WholeWord takes only blanks as bounds under Mono.
+                    jx = .Find("""" & idname & """", jx + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
                     If jx > 0 Then
                         ifEx = True
                         Exit Do
@@ -86,7 +87,7 @@ Partial Public Class mailallclients
         With Me.MailBody
             Dim jx As Integer = .Text.IndexOf("<body")
             Do
-                jx = .Find(txt, jx + 1, RichTextBoxFinds.WholeWord Or RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
+                jx = .Find("""" & txt & """", jx + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
                 If jx > 0 Then
                     ifEx = True
                     Exit Do
