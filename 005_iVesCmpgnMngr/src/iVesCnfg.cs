@@ -97,7 +97,7 @@ namespace iVesCnfg
         {
             string cnfgfile = SettingsFile("MailHost.ini");
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + cnfgpath);
-            mcFtpClient ftp = host.FtpClient ?? new mcFtpClient();
+            mcFtpClient ftp = host.FtpClient;
             string uri = ftp.FtpUri == null ? "" : ftp.FtpUri.AbsoluteUri;
             File.WriteAllText(cnfgfile, host.WebSite + "~" + host.ImageUrl + "~" + uri + "~" + ftp.UserName + "~" + ftp.Password + Environment.NewLine);
         }
