@@ -1,5 +1,4 @@
 using System;
-using System.Collections.Generic;
 using System.IO;
 
 namespace iVesCnfg
@@ -36,12 +35,17 @@ namespace iVesCnfg
 
     public class iVesSettings
     {
-        // The folder of TextField.ini.
-        private static string cnfgpath = "\\caldaRel\\caldaRelMailer";
+        /// <summary>
+        /// The folder of TextField.ini.
+        /// </summary>
+        private static string SettingsFolder()
+        {
+            return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer";
+        }
 
         private static string SettingsFile(string name)
         {
-            return Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + cnfgpath + "\\" + name;
+            return SettingsFolder() + "\\" + name;
         }
 
         /// <summary>
@@ -96,7 +100,7 @@ namespace iVesCnfg
         public static void UpdateMailHost(mcMailHost host)
         {
             string cnfgfile = SettingsFile("MailHost.ini");
-            Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + cnfgpath);
+            Directory.CreateDirectory(SettingsFolder());
             mcFtpClient ftp = host.FtpClient;
             string uri = ftp.FtpUri == null ? "" : ftp.FtpUri.AbsoluteUri;
             File.WriteAllText(cnfgfile, host.WebSite + "~" + host.ImageUrl + "~" + uri + "~" + ftp.UserName + "~" + ftp.Password + Environment.NewLine);
