@@ -12,7 +12,9 @@ namespace MailSender
         static void Main(string[] args)
         {
             Application.EnableVisualStyles();
-            Application.Run(new CseMailSender(args[0], args[1]));
+            CseMailSender form = new CseMailSender(args[0], args[1]);
+            if (!form.IsDisposed)
+                Application.Run(form);
         }
     }
 }
