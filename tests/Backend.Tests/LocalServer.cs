@@ -110,7 +110,9 @@ namespace Backend.Tests
         }
 
         /// <summary>
-        /// Runs the installer's custom action the way the setup does, through installutil.
+        /// Runs the installer's custom action the way the setup does, through installutil. Mono
+        /// now and then aborts its timer thread mid-sort as installutil exits, after the commit
+        /// (seen here): that run fails, and the install is run once more, as a reinstall.
         /// </summary>
         public static void Install()
         {
@@ -120,11 +122,18 @@ namespace Backend.Tests
                 RedirectStandardOutput = true,
                 WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
             };
-            using (var p = Process.Start(psi))
+            for (int run = 1; ; run++)
             {
-                string output = p.StandardOutput.ReadToEnd();
-                p.WaitForExit();
-                Assert.True(p.ExitCode == 0, output);
+                using (var p = Process.Start(psi))
+                {
+                    string output = p.StandardOutput.ReadToEnd();
+                    p.WaitForExit();
+                    if (p.ExitCode == 0 || run == 2)
+                    {
+                        Assert.True(p.ExitCode == 0, output);
+                        return;
+                    }
+                }
             }
         }
 
