@@ -64,12 +64,8 @@ Partial Public Class mailallclients
     ''' </summary>
     Sub saveAsMail()
         If FileIO.FileSystem.FileExists(_mailfile) Then
-            ' The default extension is the text after the dot in the file name.
-            ' "C:\mail\offer.rtf" reversed puts "offer.rtf" first, so _f(1) is "rtf".
-            Dim _wbfile = _mailfile.Split("\")
-            Array.Reverse(_wbfile)
-            Dim _f = _wbfile(0).Split(".")
-            SaveFileDialog1.DefaultExt = _f(1)
+            ' The default extension is the file name's own: "offer.rtf" gives "rtf".
+            SaveFileDialog1.DefaultExt = Path.GetExtension(_mailfile).TrimStart("."c)
         Else
             ' A path that does not exist yet, such as the untitled placeholder, defaults to HTML.
             SaveFileDialog1.DefaultExt = "htm"
@@ -87,15 +83,16 @@ Partial Public Class mailallclients
 
         Dim ext = Path.GetExtension(_mailfile)
         If LCase(ext) = ".htm" Or LCase(ext) = ".html" Then
-            ' HTML is kept as source text in the editor, so it is written as Unicode plain text
-            ' rather than RTF.
-            MailBody.SaveFile(_mailfile, RichTextBoxStreamType.UnicodePlainText)
+            ' HTML is kept as source text in the editor, so its text is written as it stands, in
+            ' UTF-16 (Encoding.Unicode) as it is loaded, rather than RTF.
+            IO.File.WriteAllText(_mailfile, MailBody.Text, System.Text.Encoding.Unicode)
             newsave(False)
         ElseIf LCase(ext) = ".rtf" Then
             MailBody.SaveFile(_mailfile, RichTextBoxStreamType.RichText)
             newsave(False)
         ElseIf LCase(ext) = ".txt" Then
-            MailBody.SaveFile(_mailfile, RichTextBoxStreamType.PlainText)
+            ' UTF-8, which LoadFile(PlainText) reads back.
+            IO.File.WriteAllText(_mailfile, MailBody.Text)
             newsave(False)
         End If
 
@@ -106,22 +103,20 @@ Partial Public Class mailallclients
     ''' to Save As.
     ''' </summary>
     Sub saveMail()
-        Dim _wbfile = _mailfile.Split("\")
-        Array.Reverse(_wbfile)
-        Dim _f = _wbfile(0).Split(".")
+        Dim _f = LCase(Path.GetExtension(_mailfile)).TrimStart("."c)
         ' Names such as "untitled.htm" from NewMail go through Save As, so the placeholder is not
         ' overwritten by a plain Save.
-        If LCase(_f(0)) = "untitled" Then
+        If LCase(Path.GetFileNameWithoutExtension(_mailfile)) = "untitled" Then
             saveAsMail()
         Else
-            If LCase(_f(1)) = "htm" Or LCase(_f(1)) = "html" Then
-                MailBody.SaveFile(_mailfile, RichTextBoxStreamType.UnicodePlainText)
+            If _f = "htm" Or _f = "html" Then
+                IO.File.WriteAllText(_mailfile, MailBody.Text, System.Text.Encoding.Unicode)
                 newsave(False)
-            ElseIf LCase(_f(1)) = "rtf" Then
+            ElseIf _f = "rtf" Then
                 MailBody.SaveFile(_mailfile, RichTextBoxStreamType.RichText)
                 newsave(False)
-            ElseIf LCase(_f(1)) = "txt" Then
-                MailBody.SaveFile(_mailfile, RichTextBoxStreamType.PlainText)
+            ElseIf _f = "txt" Then
+                IO.File.WriteAllText(_mailfile, MailBody.Text)
                 newsave(False)
             End If
         End If

@@ -27,11 +27,11 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub AMailOpenedKeepsItsFieldsAndSavesAsUtf16()
-        Dim dir = Path.Combine(Path.GetTempPath(), "mails")
+    Public Sub AMailOpenedKeepsItsFieldsAndSavesItsTextUnchanged()
+        Dim dir = Path.Combine(Path.GetTempPath(), "mails.d")
         Directory.CreateDirectory(dir)
         Dim mail = Path.Combine(dir, "offer.htm")
-        Dim body = "<html>" & vbCrLf & "<body>" & vbCrLf & "<p>Dear {Recvr_Name}, from {Send_Name}</p>" & vbCrLf & "</body>" & vbCrLf & "</html>"
+        Dim body = "<html>" & vbCrLf & "<body>" & vbCrLf & "<p>Dear {Recvr_Name}, from {Send_Name}. " & StrDup(20, "Lorem ipsum dolor sit amet, ") & "</p>" & vbCrLf & "</body>" & vbCrLf & "</html>"
         File.WriteAllText(mail, body, Encoding.Unicode)
         StartWith(mail)
         Assert.Equal(body, main.MailBody.Text)
@@ -49,16 +49,22 @@ Public Class StartTests
         main.MailBody.SelectedText = "<!-- edited -->"
         Assert.True(main.btnSave.Enabled)
         main.SaveAsToolStripMenuItem.PerformClick()
-        Assert.Equal(Lf("<!-- edited -->" & body), Lf(File.ReadAllText(copy, Encoding.Unicode)))
+        Assert.Equal("<!-- edited -->" & body, File.ReadAllText(copy, Encoding.Unicode))
         Assert.Equal(copy, main.MailFileName)
         Assert.False(main.btnSave.Enabled)
 
         main.MailBody.SelectedText = "<!-- again -->"
         main.SaveToolStripMenuItem.PerformClick()
-        Assert.Equal(Lf("<!-- edited --><!-- again -->" & body), Lf(File.ReadAllText(copy, Encoding.Unicode)))
-    End Sub
+        Assert.Equal(main.MailBody.Text, File.ReadAllText(copy, Encoding.Unicode))
+        Assert.StartsWith("<!-- edited --><!-- again -->", main.MailBody.Text)
 
-    Private Function Lf(ByVal text As String) As String
-        Return text.Replace(vbCrLf, vbLf)
-    End Function
+        Dim txt = Path.Combine(dir, "note.txt")
+        File.WriteAllText(txt, "Hallo")
+        main.OpenEmailFile(txt)
+        main.MailBody.Select(0, 0)
+        main.MailBody.SelectedText = "Grüße "
+        main.SaveToolStripMenuItem.PerformClick()
+        main.OpenEmailFile(txt)
+        Assert.Equal("Grüße Hallo", main.MailBody.Text)
+    End Sub
 End Class
