@@ -69,6 +69,8 @@ Public Class CreateNewMail
             If stype.Index > 0 Then imageIndex = 1
             ' Create a group for the templates folder.
             Dim lstViewGroup = New ListViewGroup(stype.Text & " Templates Folder")
+            ' Mono lays each item out by its group as it is added, so the group is in the list first.
+            ListView1.Groups.Add(lstViewGroup)
             For Each Curr_File As String In files
                 Dim lstViewItem As New ListViewItem(IO.Path.GetFileNameWithoutExtension(Curr_File), imageIndex)
                 ' At level 2 the second column holds the file name with its extension. At level 1
@@ -79,7 +81,6 @@ Public Class CreateNewMail
                 ' Add the item to the list.
                 ListView1.Items.Add(lstViewItem)
             Next
-            ListView1.Groups.Add(lstViewGroup)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -189,6 +190,7 @@ Public Class CreateNewMail
             ListView1.Items.Clear()
             For Each item As TreeNode In e.Node.Nodes
                 Dim lstViewGroup = New ListViewGroup(item.Text & " Templates Folder")
+                ListView1.Groups.Add(lstViewGroup)
                 Dim imageIndex As Integer = 1
                 If item.Index = 0 Then imageIndex = 0
 
@@ -202,7 +204,6 @@ Public Class CreateNewMail
                     ' Add the item to the list.
                     ListView1.Items.Add(lstViewItem)
                 Next
-                ListView1.Groups.Add(lstViewGroup)
             Next
         ElseIf e.Node.Level = 2 Then
             TemplatesListView(e.Node)

@@ -617,8 +617,9 @@ Partial Public Class StyleDialog
         ret = My.Forms.BannerHTML.ShowDialog()
         If ret = Windows.Forms.DialogResult.OK Then
             Dim CP As mcMailHost = iVesSettings.getMailHost()
-            mcbackgroundImage.Text = "url(" + My.Forms.BannerHTML.SelectedImage + ")"
-            StyleAtt = SetStyleProperty(StyleAtt, "background-image", mcbackgroundImage.Text)
+            ' The box holds the bare address, as loadAttributes leaves it; the style gets url().
+            mcbackgroundImage.Text = My.Forms.BannerHTML.SelectedImage
+            StyleAtt = SetStyleProperty(StyleAtt, "background-image", "url(" + mcbackgroundImage.Text + ")")
         End If
     End Sub
 

@@ -84,7 +84,7 @@ Partial Public Class StyleDialog
     ''' it elements. Reading its Length or an element before that throws a NullReferenceException.
     ''' </summary>
     Dim StyleAtt() As String
-    Dim _StyleString As String
+    Dim _StyleString As String = String.Empty
     ''' <summary>
     ''' The FontDialog is only declared here and stays Nothing until an instance is assigned.
     ''' </summary>

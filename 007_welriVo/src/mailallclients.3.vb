@@ -405,7 +405,8 @@ Partial Public Class mailallclients
 
     Private Sub PasteToolStripButton_Click(sender As System.Object, e As System.EventArgs) Handles PasteToolStripButton.Click, PasteToolStripMenuItem.Click, PasteToolStripMenuItem1.Click, PasteToolStripMenuItem2.Click
         SetUndo()
-        MailBody.Paste()
+        ' The editor holds the mail's source, so the clipboard's text is pasted, not its RTF.
+        MailBody.Paste(DataFormats.GetFormat(DataFormats.Text))
         WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
     End Sub
 

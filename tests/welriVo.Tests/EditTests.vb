@@ -42,6 +42,17 @@ Public Class EditTests
     End Sub
 
     <Fact>
+    Public Sub AManyLinePasteAtTheStartKeepsTheLinesInOrder()
+        StartWith()
+        Dim html = "<html>" & vbLf & "<head></head>" & vbLf & "<body></body>" & vbLf & "</html>"
+        Body(html, 0, html.Length)
+        main.CopyToolStripButton.PerformClick()
+        main.MailBody.Select(0, 0)
+        main.PasteToolStripButton.PerformClick()
+        Assert.Equal(html & html, main.MailBody.Text)
+    End Sub
+
+    <Fact>
     Public Sub TheFieldMenusListTheSenderFieldsAndInsertTheirCodes()
         iVes.CreateNewTextField()
         StartWith()

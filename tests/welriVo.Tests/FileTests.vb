@@ -42,6 +42,34 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub TheTemplateDialogListsTheTemplatesAtEveryFolderClickWhenShownAgain()
+        StartWith()
+        Dim listed As New List(Of String)
+        Dim pick = Sub(d As CreateNewMail, folder As String)
+                       Dim local = d.TreeView1.Nodes(0).Nodes(0)
+                       d.TreeView1.SelectedNode = If(folder = "Local", local, local.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = folder))
+                       listed.Add(String.Join(",", d.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).OrderBy(Function(t) t)))
+                   End Sub
+        Answer.NextWindow(Of CreateNewMail)(Sub(d)
+                                                For Each folder In {"letters", "blanks", "Local", "letters"}
+                                                    pick(d, folder)
+                                                Next
+                                                Answer.Click(d, "Cancel")
+                                            End Sub)
+        main.btnNew.PerformClick()
+        Answer.NextWindow(Of CreateNewMail)(Sub(d)
+                                                pick(d, "Local")
+                                                pick(d, "blanks")
+                                                pick(d, "letters")
+                                                d.ListView1.Items(0).Selected = True
+                                                Answer.Click(d, "OK")
+                                            End Sub)
+        main.btnNew.PerformClick()
+        Assert.Equal({"letter", "a-empty", "a-empty,letter", "letter", "a-empty,letter", "a-empty", "letter"}, listed)
+        Assert.Equal(File.ReadAllText("Templates/letters/letter.htm", Encoding.Unicode), main.MailBody.Text)
+    End Sub
+
+    <Fact>
     Public Sub NewWithTheSwitchOpensTheTemplateDialog()
         AnswerTemplate("OK")
         StartWith("/new")

@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports Backend.Tests
 Imports iVesCnfg
 Imports welriVo
@@ -43,6 +44,38 @@ Public Class ImageHostTests
             panel.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "top.png").Selected = True
             panel.btnOK.PerformClick()
             Assert.Equal("http://127.0.0.1/img/top.png", panel.SelectedImage)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThePictureDialogsStyleDialogOpensOnNoStyleAndTakesTheChosenPictureOnce()
+        Dim folder = Path.Combine(Path.GetTempPath(), "stylehost")
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "logo.png"), "logo")
+        UseHost("secret")
+        Using ftp As LocalServer = LocalServer.Ftp(folder)
+            StartWith()
+            main.MailBody.Text = "<body><p>x</p></body>"
+            main.MailBody.Select(9, 1)
+            Dim style As String = Nothing
+            Answer.NextWindow(Of PictureDialog)(Sub(p)
+                                                    Answer.NextWindow(Of StyleDialog)(Sub(d)
+                                                                                          Answer.NextWindow(Of BannerHTML)(Sub(panel)
+                                                                                                                               panel.ListView1.Items(0).Selected = True
+                                                                                                                               panel.btnOK.PerformClick()
+                                                                                                                           End Sub)
+                                                                                          d.TabControl1.SelectedTab = d.TabBackground
+                                                                                          d.btnbackgroundImage.PerformClick()
+                                                                                          ' Leaving the box, as a user moves on to OK.
+                                                                                          GetType(Control).GetMethod("OnLostFocus", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d.mcbackgroundImage, {EventArgs.Empty})
+                                                                                          d.OK_Button.PerformClick()
+                                                                                      End Sub)
+                                                    p.btnStyle.PerformClick()
+                                                    style = p.Style.Text
+                                                    p.Button2.PerformClick()
+                                                End Sub)
+            main.PictureToolStripMenuItem.PerformClick()
+            Assert.Equal("background-image: url(http://127.0.0.1/img/logo.png);", style)
         End Using
     End Sub
 

@@ -28,6 +28,8 @@ Public MustInherit Class MainWindow
     Protected Sub StartWith(ParamArray args() As String)
         Dim commandLine = GetType(ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance)
         commandLine.SetValue(welriVo.My.MyProject.Application, New ReadOnlyCollection(Of String)(args))
+        ' As My.Application.Run does with the project's EnableVisualStyles.
+        Application.EnableVisualStyles()
         main = welriVo.My.MyProject.Forms.mailallclients
         main.Show()
         Application.DoEvents()
