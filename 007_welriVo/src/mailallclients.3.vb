@@ -103,19 +103,19 @@ Partial Public Class mailallclients
     ''' to Save As.
     ''' </summary>
     Sub saveMail()
-        Dim _f = LCase(Path.GetExtension(_mailfile)).TrimStart("."c)
+        Dim ext = LCase(Path.GetExtension(_mailfile))
         ' Names such as "untitled.htm" from NewMail go through Save As, so the placeholder is not
         ' overwritten by a plain Save.
         If LCase(Path.GetFileNameWithoutExtension(_mailfile)) = "untitled" Then
             saveAsMail()
         Else
-            If _f = "htm" Or _f = "html" Then
+            If ext = ".htm" Or ext = ".html" Then
                 IO.File.WriteAllText(_mailfile, MailBody.Text, System.Text.Encoding.Unicode)
                 newsave(False)
-            ElseIf _f = "rtf" Then
+            ElseIf ext = ".rtf" Then
                 MailBody.SaveFile(_mailfile, RichTextBoxStreamType.RichText)
                 newsave(False)
-            ElseIf _f = "txt" Then
+            ElseIf ext = ".txt" Then
                 IO.File.WriteAllText(_mailfile, MailBody.Text)
                 newsave(False)
             End If

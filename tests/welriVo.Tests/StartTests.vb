@@ -56,7 +56,7 @@ Public Class StartTests
         main.MailBody.SelectedText = "<!-- again -->"
         main.SaveToolStripMenuItem.PerformClick()
         Assert.Equal(main.MailBody.Text, File.ReadAllText(copy, Encoding.Unicode))
-        Assert.StartsWith("<!-- edited --><!-- again -->", main.MailBody.Text)
+        Assert.Equal("<!-- edited --><!-- again -->" & body, main.MailBody.Text)
 
         Dim txt = Path.Combine(dir, "note.txt")
         File.WriteAllText(txt, "Hallo")
