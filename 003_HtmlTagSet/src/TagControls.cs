@@ -52,6 +52,7 @@ namespace HtmlTagSet
             string srcval = "";
             string codebaseval = "";
             string standbyval = "";
+            string classval = "";
 
             // The full text is kept so that later code in this class can refer back to the last
             // tag that was read.
@@ -61,7 +62,7 @@ namespace HtmlTagSet
             // OpenTag empty.
             int epos = tagString.IndexOf(">")+1;
             string OpenTag = tagString.Substring(0, epos);
-            // These six attributes can hold spaces, so their quoted values are taken out before
+            // These seven attributes can hold spaces, so their quoted values are taken out before
             // the space split below. For example, style="color: red" yields the value color: red.
             style = PropertyString("style=", OpenTag);
             alt = PropertyString("alt=", OpenTag);
@@ -69,6 +70,7 @@ namespace HtmlTagSet
             codebaseval = PropertyString("codebase=", OpenTag);
             titleval = PropertyString("title=", OpenTag);
             standbyval = PropertyString("standby=", OpenTag);
+            classval = PropertyString("class=", OpenTag);
                                     
             // The first space ends the tag name. With no space, the tag is treated as having no
             // attributes at all.
@@ -111,6 +113,10 @@ namespace HtmlTagSet
                 {
                     tx = tx.Replace(standbyval, "");
                 }
+                if (classval != "")
+                {
+                    tx = tx.Replace("class=\"" + classval + "\"", "class=\"\"").Replace("class='" + classval + "'", "class=''");
+                }
                 tx = tx.Trim();
                 string[] propErties = HtmlTagPropertyString(SelectedTagName);                
                
@@ -124,9 +130,9 @@ namespace HtmlTagSet
                         if (Props[i].Contains("="))
                         {
                             bool blnfound = false;
-                            string[] PropVal = Props[i].Split('=');                            
-                            // Only the text between the first and second '=' is used as the value,
-                            // with its surrounding quotes removed.
+                            string[] PropVal = Props[i].Split(new char[] { '=' }, 2);
+                            // The text after the first '=' is the value, with its surrounding
+                            // quotes removed.
                             string val = PropVal[1].Trim(new char[] { '\'', '"' });
                             // A token is kept as a property only if its name appears in the list
                             // for this tag. Any other name is tried against the event list next,
@@ -138,7 +144,7 @@ namespace HtmlTagSet
                                     blnfound = true;
                                     TagProperty pp = new TagProperty();
                                     pp.Name = PropVal[0];
-                                    // For the six attributes read earlier, the token holds an
+                                    // For the seven attributes read earlier, the token holds an
                                     // empty value, so the stored full value replaces it.
                                     switch (prop)
                                     {
@@ -159,6 +165,9 @@ namespace HtmlTagSet
                                             break;
                                         case "standby":
                                             pp.Value = standbyval;
+                                            break;
+                                        case "class":
+                                            pp.Value = classval != "" ? classval : val;
                                             break;
                                         default:
                                             pp.Value = val;
@@ -194,9 +203,8 @@ namespace HtmlTagSet
             }
             else //If tag has no proporties
             {
-                // A bare tag such as "<br>" becomes "br". A tag written "<br/>" keeps its '/',
-                // because only '<' and '>' are trimmed.
-                tag.TagName = OpenTag.Trim(new char[] { '<', '>' });
+                // A bare tag such as "<br>" or "<br/>" becomes "br".
+                tag.TagName = OpenTag.Trim(new char[] { '<', '>', '/' });
             }
             // Inner text is read only for tags that are not in the self-closing list.
             tag.SelfClose = SelfCloseTag(tag.TagName);
@@ -303,33 +311,40 @@ namespace HtmlTagSet
             tag.Property = new List<TagProperty>();
             string style = "";
             int epos = _seltex.IndexOf(">") + 1;
-            string OpenTag = _seltex.Substring(1, epos);
+            string OpenTag = _seltex.Substring(1, epos - 1);
             int styleSt = OpenTag.IndexOf("style='");
             if (styleSt > -1)
             {
-                style = OpenTag.Substring(styleSt + 8, OpenTag.IndexOf("'", styleSt + 9) - (styleSt + 7));
+                style = OpenTag.Substring(styleSt + 7, OpenTag.IndexOf("'", styleSt + 7) - (styleSt + 7));
             }
             else
             {
                 styleSt = OpenTag.IndexOf("style=\"");
                 if (styleSt > -1)
                 {
-                    style = OpenTag.Substring(styleSt + 8, OpenTag.IndexOf("\"", styleSt + 9) - (styleSt + 7));
+                    style = OpenTag.Substring(styleSt + 7, OpenTag.IndexOf("\"", styleSt + 7) - (styleSt + 7));
                 }
             }
             int spos = OpenTag.IndexOf(" "); 
             if (spos > 0)
             {
-                tag.TagName = OpenTag.Substring(2, spos).Trim( new char[] { ' '});
+                tag.TagName = OpenTag.Substring(0, spos).Trim( new char[] { ' '});
                 string tx = OpenTag.Substring(spos + 1);
                 tx = tx.Replace(">", "");
-                tx = tx.Replace(style, "");
+                if (style != "")
+                {
+                    tx = tx.Replace(style, "");
+                }
 
                 tx = tx.Trim(new char[] { ' ' });
                 string[] Props = tx.Split(' ');
                 for (int i = 0; i < Props.Length; i++)
                 {
-                    string[] PropVal = Props[i].Split('=');
+                    string[] PropVal = Props[i].Split(new char[] { '=' }, 2);
+                    if (PropVal.Length < 2)
+                    {
+                        continue;
+                    }
                     string val = PropVal[1].Replace("'", "");
                     val = val.Replace("\"", "");
                     TagProperty pp = new TagProperty();
@@ -347,7 +362,7 @@ namespace HtmlTagSet
             }
             else //If tag has no proporties
             {
-                tag.TagName = OpenTag.Trim(new char[] { '<', '>' });
+                tag.TagName = OpenTag.Trim(new char[] { '<', '>', '/' });
             }
             tag.SelfClose = SelfCloseTag(tag.TagName);
             return tag;

@@ -152,29 +152,34 @@ namespace iVesCmpgnMngr
             cEvents.PrimaryKey = keyCols;
 
             string Mfile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\" + CmpnName + ".mcc";
-            // A missing or unreadable file, or a duplicate event name, ends reading inside this
-            // catch. The caller then gets an empty or partial table rather than an exception.
+            // A campaign without a file yet gives an empty table. An unreadable file, a malformed
+            // line or a duplicate event name throws, so that no caller rewrites the file from a
+            // partial table.
             try
             {
-                StreamReader rdr = new StreamReader(Mfile);
-                while (rdr.Peek() >= 0)
+                using (StreamReader rdr = new StreamReader(Mfile))
                 {
-                    string[] data = rdr.ReadLine().Split('~');
-                    DataRow newRow = cEvents.NewRow();
-                    newRow.BeginEdit();
-                    // Every line ends with '~', so Split yields one empty trailing part. The 16
-                    // values plus the trailer give 17 parts, and the last one is skipped.
-                    for (int i = 0; i < data.Length - 1; i++)
+                    while (rdr.Peek() >= 0)
                     {
-                        newRow[i] = data[i];
+                        string[] data = rdr.ReadLine().Split('~');
+                        DataRow newRow = cEvents.NewRow();
+                        newRow.BeginEdit();
+                        // Every line ends with '~', so Split yields one empty trailing part. The 16
+                        // values plus the trailer give 17 parts, and the last one is skipped.
+                        for (int i = 0; i < data.Length - 1; i++)
+                        {
+                            newRow[i] = data[i];
+                        }
+                        newRow.EndEdit();
+                        cEvents.Rows.Add(newRow);
                     }
-                    newRow.EndEdit();
-                    cEvents.Rows.Add(newRow);
                 }
-                rdr.Close();
                 cEvents.AcceptChanges();
             }
-            catch (Exception)
+            catch (FileNotFoundException)
+            {
+            }
+            catch (DirectoryNotFoundException)
             {
             }
             return cEvents;

@@ -22,6 +22,15 @@ namespace iVesCmpgnMngr
             foreach (string myLine in File.ReadAllLines(cnfgfile))
             {
                 string[] myLn = myLine.Split('~');
+                // A line without '~' is the rest of the text before it, which held a line break.
+                if (myLn.Length < 2)
+                {
+                    if (txtfield.Count > 0)
+                    {
+                        txtfield[txtfield.Count - 1].Text += Environment.NewLine + myLine;
+                    }
+                    continue;
+                }
                 MailTextField txtf = new MailTextField();
                 txtf.Code = myLn[0];
                 // Only the part up to the next '~' is kept, so text must not contain '~'. For

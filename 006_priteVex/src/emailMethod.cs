@@ -122,6 +122,10 @@ namespace priteVex
                         break;
                     }
                     string[] rows = line.Split('~');
+                    if (rows.Length < 4)
+                    {
+                        continue;
+                    }
                     rows[1] = rows[1].Trim();
 
                     if ( IsValidEmail(rows[1]) && !isBadEmail(rows[1]) && !EmailExist(rows[1], dtbl) )
@@ -139,6 +143,7 @@ namespace priteVex
                     }
                 }
                 dtbl.AcceptChanges();
+                sr.Close();
 
             }
             catch (Exception Ex)
@@ -178,6 +183,7 @@ namespace priteVex
                     string email = sr.ReadLine().Trim();
                     emails.Add(email);
                 }
+                sr.Close();
             }
             catch (Exception Ex)
             {
@@ -198,6 +204,7 @@ namespace priteVex
                     string email = sr.ReadLine().Trim();
                     emails.Add(email);
                 }
+                sr.Close();
             }
             catch (Exception Ex)
             {

@@ -157,6 +157,7 @@ namespace MailSender
                     string str = read.ReadLine();
                     mlist.Add(str.Trim());
                 }
+                read.Close();
             }
             catch (Exception) { }
             return mlist;

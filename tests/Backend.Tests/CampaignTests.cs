@@ -70,13 +70,21 @@ namespace Backend.Tests
         }
 
         [Fact]
-        public void AnEventNameMayNotBeAddedTwice()
+        public void AnEventNameMayNotBeAddedTwiceNorAFileRewrittenFromPartOfIt()
         {
             Home.LocalMailServer();
             string campaign = "Twice" + Guid.NewGuid().ToString("N");
             CampaignMethod.AddNewEvent(NewEvent(campaign, "Only"));
             Assert.ThrowsAny<Exception>(() => CampaignMethod.AddNewEvent(NewEvent(campaign, "Only")));
             Assert.Single(CampaignMethod.getCampaignEvents(campaign).Rows);
+
+            CampaignEvent tilde = NewEvent(campaign, "Tilde");
+            tilde.Subject = "Sale ~ today";
+            CampaignMethod.AddNewEvent(tilde);
+            string file = Path.Combine(Home.Personal, "CaldarelMailer", "Campaigns", campaign + ".mcc");
+            string stored = File.ReadAllText(file);
+            Assert.ThrowsAny<Exception>(() => CampaignMethod.AddNewEvent(NewEvent(campaign, "Third")));
+            Assert.Equal(stored, File.ReadAllText(file));
         }
 
         [Fact]
@@ -120,8 +128,9 @@ namespace Backend.Tests
             fields.Single(f => f.Code == "{Send_Name}").Text = "Ann Lee";
             fields.Single(f => f.Code == "{Send_CompanyName}").Text = "Shop Ltd";
             fields.Single(f => f.Code == "{Unsubscribe}").Text = "<a href=\"http://shop.example/off\">unsubscribe</a>";
+            fields.Single(f => f.Code == "{Send_Address}").Text = "1 Main St" + Environment.NewLine + "Springfield";
             Assert.Equal("ok", iVes.UpdateTextField(fields));
-            Assert.Equal("Ann Lee", iVes.GetTextField().Single(f => f.Code == "{Send_Name}").Text);
+            Assert.Equal(fields.Select(f => f.Code + "=" + f.Text), iVes.GetTextField().Select(f => f.Code + "=" + f.Text));
 
             Assert.Equal("Hi {Recvr_Name}, from Ann Lee ", iVes.SetMailTextField("Hi {Recvr_Name}, from {Send_Name} {Send_Phone}"));
 

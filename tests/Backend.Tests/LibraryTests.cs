@@ -44,10 +44,11 @@ namespace Backend.Tests
                 Assert.Equal(new object[] { "Ann ", "---" }, new[] { rawList.Rows[0][0], rawList.Rows[0][2] });
 
                 string bmc = Path.Combine(dir, "list.bmc");
-                File.WriteAllText(bmc, "Ann~ann@example.com~ok~1/1/2026\nBlocked~blocked@example.com~ok~1/1/2026\nAnn again~ann@example.com~ok~1/1/2026\n");
+                File.WriteAllText(bmc, "cy@example.com\nAnn~ann@example.com~ok~1/1/2026\nBlocked~blocked@example.com~ok~1/1/2026\nAnn again~ann@example.com~ok~1/1/2026\n");
                 DataTable bmcList = new priteVex.EmailMethod().GetMailListFile(bmc);
                 Assert.Single(bmcList.Rows);
                 Assert.Equal(new object[] { "Ann", "ann@example.com", "ok", "1/1/2026" }, bmcList.Rows[0].ItemArray);
+                File.Delete(bmc);
 
                 Assert.Empty(new priteVex.EmailMethod().GetMailListFile(Path.Combine(dir, "list.csv")).Rows);
             }
@@ -79,6 +80,15 @@ namespace Backend.Tests
             Assert.True(img.SelfClose);
             Assert.Equal("<img src=\"a b.png\" alt=\"A picture\" />", tc.BuildHtmlTagString(img));
             Assert.Equal("br", tc.loadTagProperty("<br>").TagName);
+            Assert.True(tc.loadTagProperty("<br/>").SelfClose);
+
+            HTMLTag div = tc.loadTagProperty("<div class=\"box wide\" id=\"d1\"><a href=\"http://example.com/?a=1&b=2\">Go</a></div>");
+            Assert.Equal(new[] { "class=box wide", "id=d1" }, div.Property.Select(p => p.Name + "=" + p.Value));
+            Assert.Equal("http://example.com/?a=1&b=2", tc.loadTagProperty(div.InnerText).Property.Single().Value);
+
+            HTMLTag read = tc.ReadTagPropertyString("<div id='d1' style='color: red'  hidden>");
+            Assert.Equal("div", read.TagName);
+            Assert.Equal(new[] { "id=d1", "style=color: red" }, read.Property.Select(p => p.Name + "=" + p.Value));
         }
 
         [Fact]

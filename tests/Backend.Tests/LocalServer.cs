@@ -138,13 +138,10 @@ namespace Backend.Tests
         }
 
         /// <summary>
-        /// Writes the filter list in data\; the libraries leave their readers of it open until
-        /// they are collected.
+        /// Writes the filter list in data\, which the libraries read for each address.
         /// </summary>
         public static void Filter(string address)
         {
-            GC.Collect();
-            GC.WaitForPendingFinalizers();
             File.WriteAllText("data/filteredMail.bmf", address + "\n");
         }
 
