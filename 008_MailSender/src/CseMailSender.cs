@@ -120,6 +120,7 @@ namespace MailSender
                 {
                     MessageBox.Show("Cannot find " + MyCampaign.MailList + " File!", "caldaRel Mail Sender");
                     Close();
+                    return;
                 }
 
                 MailList = mclist.GetRawList(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList);
@@ -130,6 +131,7 @@ namespace MailSender
                 {
                     MessageBox.Show("No Email File Found!" + "\n" + mailbody , "caldaRel Mail Sender");
                     Close();
+                    return;
                 }
 
 
@@ -565,7 +567,15 @@ namespace MailSender
                 
                 logtext = LogList;
                 CampaignMethod.EventsLog(LogList);
-                
+
+                // The message being sent goes out first, so that the worker and its completion
+                // handler are done with the window before it closes.
+                stopButton.Enabled = false;
+                while (this.backgroundWorker.IsBusy)
+                {
+                    Application.DoEvents();
+                    Thread.Sleep(10);
+                }
                 this.Close();
                 
             }
@@ -658,7 +668,8 @@ namespace MailSender
 
 
                 // Column 1 may hold several addresses separated by ';', and each one goes to To. A
-                // blank cell leaves To empty, so the send throws and the row is counted as failed.
+                // blank cell or a malformed address leaves To empty, so the send throws and the
+                // row is counted as failed.
                 if (r1[1].ToString().Trim().Length > 0)
                 {
                     string[] mails = r1[1].ToString().Split(';');
@@ -666,8 +677,13 @@ namespace MailSender
                     for (int k = 0; k < mails.Length; k++)
                     {
                         string s = mails[k];
-                        MailAddress to = new MailAddress(s);
-                        m1.To.Add(to);
+                        try
+                        {
+                            MailAddress to = new MailAddress(s);
+                            m1.To.Add(to);
+                        }
+                        catch (FormatException) { }
+                        catch (ArgumentException) { }
                     }
                 }
 
@@ -781,8 +797,8 @@ namespace MailSender
 
         private void backgroundWorker1_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
         {
-            // Only exceptions that escape DoWork arrive here. Per-message failures are caught
-            // inside the loop.
+            // Only exceptions that escape DoWork arrive here, and each is shown. Per-message
+            // failures are caught inside the loop.
             if (IsSmtpException(e.Error))
             {
                 this.outputTextBox.AppendText(Environment.NewLine + "**" + e.Error.Message + "**");
@@ -790,6 +806,10 @@ namespace MailSender
 
             }
             else if (IsSmtpFailedRecipientException(e.Error))
+            {
+                this.outputTextBox.AppendText(Environment.NewLine + "**" + e.Error.Message + "**");
+            }
+            else if (e.Error != null)
             {
                 this.outputTextBox.AppendText(Environment.NewLine + "**" + e.Error.Message + "**");
             }

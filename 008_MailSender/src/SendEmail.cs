@@ -13,9 +13,9 @@ namespace MailSender
     public class SendEmail: IDisposable
     {
         /// <summary>
-        /// The string for SendCompleted callback function
+        /// The status of this sender's last send
         /// </summary>
-        protected static string mailSent;
+        protected string mailSent;
         SmtpClient client;
         public SendEmail(mcAccount mhost)
         {
@@ -25,10 +25,9 @@ namespace MailSender
               SendCompletedEventHandler(SendCompletedCallback);
         }
         /// <summary>
-        /// Runs when an asynchronous send finishes and writes the status to the static field, which
-        /// all instances share.
+        /// Runs when an asynchronous send finishes and writes its status.
         /// </summary>
-        protected static void SendCompletedCallback(object sender,
+        protected void SendCompletedCallback(object sender,
                                            AsyncCompletedEventArgs e)
         {
             String token = (string)e.UserState;
@@ -37,7 +36,7 @@ namespace MailSender
             {
                 mailSent = string.Concat("canceled. ", token);
             }
-            if (e.Error != null)
+            else if (e.Error != null)
             {
                 mailSent = string.Concat(string.Concat(string.Concat("error. ", token), " "), e.Error.ToString());
             }
@@ -58,11 +57,11 @@ namespace MailSender
                 SmtpStatusCode statusCode;
                 Exception iex = null;
                 string userState = "Sending emails";
+                mailSent = "";
                 try
                 {
-                    // SendAsync returns before delivery; its outcome reaches mailSent later
-                    // through SendCompletedCallback.
-                    client.SendAsync(mail, userState);
+                    client.Send(mail);
+                    mailSent = string.Concat("ok. ", userState);
                 }
                 catch (SmtpFailedRecipientsException sfre)
                 {
@@ -77,6 +76,7 @@ namespace MailSender
                             // whole message synchronously, once per such recipient.
                             Thread.Sleep(5000);
                             client.Send(mail);
+                            mailSent = string.Concat("ok. ", userState);
                         }
                         else
                         {
@@ -92,7 +92,6 @@ namespace MailSender
                     mailSent += "Message Error";
                     string tmp = iex.ToString();
                 }
-                // Holds whatever status was last written, by this or an earlier send.
                 return mailSent;
         } //end SendMessage()
 

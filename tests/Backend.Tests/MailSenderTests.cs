@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.IO;
 using System.Linq;
@@ -27,11 +28,12 @@ namespace Backend.Tests
             Home.Filter("blocked@example.com");
             Directory.CreateDirectory(Path.Combine(Campaigns, "MailList"));
             Directory.CreateDirectory(Path.Combine(Campaigns, "Emails"));
-            File.WriteAllText(Path.Combine(Campaigns, "MailList", "list.raw"), "Cy Doe <cy@example.com>; bob@example.org; Bad <nope>; blocked@example.com\n");
+            File.WriteAllText(Path.Combine(Campaigns, "MailList", "list.raw"), "Cy Doe <cy@example.com>; .dot@example.com; bob@example.org; Bad <nope>; blocked@example.com\n");
             File.WriteAllText(Path.Combine(Campaigns, "Emails", "offer.htm"),
                 "<html><body><p>Dear {Recvr_Name} at {Recvr_Email}, {Send_Name} writes: cs_email_subject (mc_ms_id)</p></body></html>", Encoding.Unicode);
             string attachment = Path.Combine(Campaigns, "price.txt");
-            File.WriteAllText(attachment, "price list");
+            if (!File.Exists(attachment))
+                File.WriteAllText(attachment, "price list");
 
             string campaign = "Shop" + Guid.NewGuid().ToString("N").Substring(0, 8);
             CampaignMethod.AddNewEvent(new CampaignEvent
@@ -66,11 +68,43 @@ namespace Backend.Tests
             }
             DataTable log = CampaignMethod.ReadEventLog();
             Assert.Equal(new[] { "Started", "completed" }, log.Rows.Cast<DataRow>().Select(r => r["Status"]));
-            Assert.Equal("2 of 2", log.Rows[1]["Count"]);
+            Assert.Equal("3 of 3", log.Rows[1]["Count"]);
             Assert.Equal("Automatic", log.Rows[0]["Mode"]);
             Assert.Contains("Shop~12~Winter offer~0~", File.ReadAllText(Path.Combine(Home.Personal, "CaldarelMailer", "Campaigns.ini")));
             Assert.Equal("sent", new CampaignEvent(campaign, "Launch").Status);
             Home.Filter("");
+        }
+
+        [Fact]
+        public void AMissingListStopsTheSenderWithOneMessageAndAnErrorInTheRunIsShown()
+        {
+            string campaign = SetUpCampaign("1");
+            var ev = new CampaignEvent(campaign, "Launch") { MailList = "missing.raw" };
+            CampaignMethod.UpdateEvent(ev);
+            var captions = new List<string>();
+            using (var timer = new Timer { Interval = 200 })
+            {
+                timer.Tick += (s, e) => Application.OpenForms.Cast<Form>().ToList().ForEach(f => { captions.Add(f.Text); f.Close(); });
+                timer.Start();
+                Assert.True(new CseMailSender(campaign, "Launch").IsDisposed);
+            }
+            Assert.Equal(new[] { "caldaRel Mail Sender" }, captions);
+
+            ev.MailList = "list.raw";
+            ev.SenderName = "Shop \"News\"";
+            CampaignMethod.UpdateEvent(ev);
+            var form = new CseMailSender(campaign, "Launch");
+            string shown = "";
+            form.FormClosing += (s, e) => shown = string.Join("|", All(form).OfType<RichTextBox>().Select(r => r.Text));
+            Application.Run(form);
+            Assert.Contains("**An invalid character", shown);
+            Assert.DoesNotContain("Completed List", shown);
+            Home.Filter("");
+        }
+
+        static IEnumerable<Control> All(Control parent)
+        {
+            return parent.Controls.Cast<Control>().SelectMany(c => new[] { c }.Concat(All(c)));
         }
 
         [Fact]
@@ -93,7 +127,7 @@ namespace Backend.Tests
             using (LocalServer smtp = LocalServer.Smtp())
             using (var sender = new SendEmail(iVesSettings.getMailServer(1)))
             {
-                sender.SendMessage(new MailMessage("news@example.com", "ann@example.com", "Hello", "A short note"));
+                Assert.Equal("ok. Sending emails", sender.SendMessage(new MailMessage("news@example.com", "ann@example.com", "Hello", "A short note")));
                 string received = smtp.WaitFor("END MESSAGE", 1);
                 Assert.Contains("To: ann@example.com", received);
                 Assert.Contains("A short note", received);
