@@ -62,12 +62,12 @@ Public Class BannerHTML
                 StatMsg(response.WelcomeMessage + Environment.NewLine, Color.Green)
                 Dim responseStream As Stream = response.GetResponseStream
                 Dim reader As New StreamReader(responseStream)
-                ' Peek returns -1 at end of stream, which ends the loop. Each line is one name
-                ' from the listing.
-                While reader.Peek > 0
-
-                    Dim dq As String = reader.ReadLine
+                ' ReadLine returns Nothing at the end of the stream, which ends the loop. Each line
+                ' is one name from the listing.
+                Dim dq As String = reader.ReadLine
+                While dq IsNot Nothing
                     folderlist.Add(dq)
+                    dq = reader.ReadLine
                 End While
                 StatMsg(response.StatusDescription + Environment.NewLine, Color.Blue)
                 reader.Close()
@@ -98,6 +98,7 @@ Public Class BannerHTML
                 reqFTP = DirectCast(WebRequest.Create(mailhost.FtpClient.FtpUri.AbsoluteUri + filedir), FtpWebRequest)
             Catch ex As Exception
                 StatMsg("Cannot connect to: " + mailhost.FtpClient.FtpUri.AbsoluteUri + filedir + Environment.NewLine, Color.Red)
+                btnUpload.Enabled = True
                 Return
             End Try
 
@@ -144,13 +145,20 @@ Public Class BannerHTML
             Dim arrBLOB() As Byte
             Dim ftpstrm As New System.Net.WebClient()
             ftpstrm.Credentials = New NetworkCredential(mailhost.FtpClient.UserName, mailhost.FtpClient.Password)
-            ' The whole file is held in memory before it is written out.
-            arrBLOB = ftpstrm.DownloadData(mailhost.FtpClient.FtpUri.AbsoluteUri + filename)
-            ' File.Create overwrites an existing file at the chosen path.
-            fs = System.IO.File.Create(sfd.FileName)
-            fs.Write(arrBLOB, 0, arrBLOB.Length)
-            fs.Close()
-            StatMsg("Download Complete" + Environment.NewLine, Color.Black)
+            Try
+                ' The whole file is held in memory before it is written out.
+                arrBLOB = ftpstrm.DownloadData(mailhost.FtpClient.FtpUri.AbsoluteUri + filename)
+                ' File.Create overwrites an existing file at the chosen path.
+                fs = System.IO.File.Create(sfd.FileName)
+                Try
+                    fs.Write(arrBLOB, 0, arrBLOB.Length)
+                Finally
+                    fs.Close()
+                End Try
+                StatMsg("Download Complete" + Environment.NewLine, Color.Black)
+            Catch ex As Exception
+                StatMsg(ex.Message + Environment.NewLine, Color.Red)
+            End Try
         End If
 
     End Sub
@@ -163,10 +171,15 @@ Public Class BannerHTML
         If reqFTP IsNot Nothing Then
             reqFTP.Credentials = New NetworkCredential(mailhost.FtpClient.UserName, mailhost.FtpClient.Password)
             reqFTP.Method = WebRequestMethods.Ftp.DeleteFile
-            Dim response As FtpWebResponse
-            response = DirectCast(reqFTP.GetResponse, FtpWebResponse)
-            StatMsg(response.StatusDescription + Environment.NewLine, Color.Blue)
-            PopListView(ImageHostFolder())
+            Try
+                Dim response As FtpWebResponse
+                response = DirectCast(reqFTP.GetResponse, FtpWebResponse)
+                StatMsg(response.StatusDescription + Environment.NewLine, Color.Blue)
+                response.Close()
+                PopListView(ImageHostFolder())
+            Catch ex As Exception
+                StatMsg(ex.Message + Environment.NewLine, Color.Red)
+            End Try
         End If
     End Sub
 

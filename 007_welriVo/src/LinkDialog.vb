@@ -58,8 +58,8 @@ Public Class LinkDialog
         End Set
     End Property
     Public Function UpdateTagProperties() As List(Of TagProperty)
-        ' The list starts empty, so only these six attributes go into the rebuilt tag.
-        Dim src As New List(Of TagProperty)
+        ' The anchor's own attributes are kept, and these six are set from the form.
+        Dim src As List(Of TagProperty) = htmtag.Property
         src = tgcon.SetTagProperty(src, "class", tgclass.Text)
         src = tgcon.SetTagProperty(src, "id", aID.Text)
         src = tgcon.SetTagProperty(src, "href", hlinkUrl.Text)
@@ -101,7 +101,7 @@ Public Class LinkDialog
                         hlinkUrl.Text &= str(1)
                     End If
                     If str.Length > 2 Then
-                        hlinkUrl.Text &= str(2)
+                        hlinkUrl.Text &= String.Join("/", str, 2, str.Length - 2)
                     End If
                 Else
                     hlinkUrl.Text = aType.Text & "//" & inp
@@ -110,15 +110,12 @@ Public Class LinkDialog
                 hlinkUrl.Text = aType.Text & "//"
             End If
         Else
-            ' With "other" the scheme is stripped and only the host is kept; text with no "/" is
-            ' left as it is.
+            ' With "other" the scheme is stripped and the rest of the address is kept; text with no
+            ' scheme is left as it is.
             If inp.Length > 0 Then
                 href = inp.Split("/"c)
-                If href.Length > 1 Then
-                    hlinkUrl.Text = href(1)
-                End If
-                If href.Length > 2 Then
-                    hlinkUrl.Text = href(2)
+                If href.Length > 2 AndAlso inp.Contains("//") Then
+                    hlinkUrl.Text = String.Join("/", href, 2, href.Length - 2)
                 End If
             Else
                 hlinkUrl.Text = String.Empty

@@ -172,11 +172,12 @@ Partial Public Class mailallclients
                                 Else
                                     _ChildElement = _CurrentElement.Children(0)
                                 End If
+                            Else
+                                _ChildElement = _CurrentElement.Children(0)
                             End If
                         ElseIf _CurrentElement.Children(0).TagName <> "BR" Then
                             _ChildElement = _CurrentElement.Children(0)
                         End If
-                        _ChildElement = _CurrentElement.Children(0)
                     Else
                         _ChildElement = Nothing
                     End If
@@ -290,8 +291,8 @@ Partial Public Class mailallclients
             If cb = MsgBoxResult.Cancel Then Exit Sub
             If cb = MsgBoxResult.Yes Then saveMail()
         End If
-        If Not Directory.Exists("Temp") Then Directory.CreateDirectory("Temp")
-        File.WriteAllText("Temp\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
+        If Not Directory.Exists(Application.StartupPath & "\Temp") Then Directory.CreateDirectory(Application.StartupPath & "\Temp")
+        File.WriteAllText(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
 
         Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", New Uri(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile)).LocalPath))
         procStart.EnableRaisingEvents = True

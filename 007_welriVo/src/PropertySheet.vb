@@ -68,6 +68,9 @@ Public Class PropertySheet
                         ' "header".
                         ct.Items.Add(style.Name.Trim("."c))
                     Next
+                    ' A value that is not one of the listed names, such as several classes, is
+                    ' listed too, so that the cell can show it.
+                    If val <> "" AndAlso Not ct.Items.Contains(val) Then ct.Items.Add(val)
                     ct.Value = val
                     Dim rid = iPropertyGrid.Rows.Add(1)
                     iPropertyGrid.Rows(rid).Cells(0).Value = tgp

@@ -25,13 +25,15 @@ Public Class SendEmail
             ' The retry is chosen by matching "again later" in the exception text, so it depends
             ' on the server's wording.
             If InStr(ex.Message, "again later") > 0 Then
-                ' Waits five seconds before the single retry.
+                ' Waits five seconds before the single retry, whose failure reaches the caller.
                 Threading.Thread.Sleep(5000)
-                m.SendAsync(mcMessage, "Sending Mail")
+                m.Send(mcMessage)
             Else
                 ' Only the message text is carried into the new SmtpException.
                 Throw New SmtpException(ex.Message)
             End If
+        Finally
+            m.Dispose()
         End Try
         
     End Sub

@@ -14,7 +14,7 @@ Partial Public Class StyleDialog
       ' Names with a hyphen are routed by their first segment. The group loaders re-split the raw
       ' entry and match the full name.
       If InStr(atributes(0), "-") > 0 Then
-        Dim attName() As String = Split(atributes(0), "-")
+        Dim attName() As String = Split(Trim(atributes(0)), "-")
         Select Case attName(0)
           Case "font"
             loadFonts(e)
@@ -96,7 +96,8 @@ Partial Public Class StyleDialog
             StyleAtt = SetStyleProperty(StyleAtt, "bottom", loadUnits(atributes(1), PositionBottom, PositionBottomUnit))
           Case "margin"
             ' A single value ticks BoxMargin and fills only the Top controls. With more than one,
-            ' four values are read in CSS order top, right, bottom, left and the box is unticked.
+            ' the values are read in CSS order top, right, bottom, left and the box is unticked; a
+            ' missing bottom repeats the top, and a missing left repeats the right.
             Dim ts() As String = Split(atributes(1), " ")
             If ts.Length = 1 Then
               BoxMargin.Checked = True
@@ -104,8 +105,8 @@ Partial Public Class StyleDialog
             ElseIf ts.Length > 1 Then
               loadUnits(ts(0), Me.BoxMarginTop, BoxMarginTopUnit)
               loadUnits(ts(1), Me.BoxMarginRight, BoxMarginRightUnit)
-              loadUnits(ts(2), Me.BoxMarginBottom, BoxMarginBottomUnit)
-              loadUnits(ts(3), Me.BoxMarginLeft, BoxMarginLeftUnit)
+              loadUnits(ts(If(ts.Length > 2, 2, 0)), Me.BoxMarginBottom, BoxMarginBottomUnit)
+              loadUnits(ts(If(ts.Length > 3, 3, 1)), Me.BoxMarginLeft, BoxMarginLeftUnit)
               StyleAtt = SetStyleProperty(StyleAtt, "margin", atributes(1))
               BoxMargin.Checked = False
             End If
@@ -121,8 +122,8 @@ Partial Public Class StyleDialog
             ElseIf ts.Length > 1 Then
               loadUnits(ts(0), Me.BoxPaddingTop, BoxPaddingTopUnit)
               loadUnits(ts(1), Me.BoxPaddingRight, BoxPaddingRightUnit)
-              loadUnits(ts(2), Me.BoxPaddingBottom, BoxPaddingBottomUnit)
-              loadUnits(ts(3), Me.BoxPaddingLeft, BoxPaddingLeftUnit)
+              loadUnits(ts(If(ts.Length > 2, 2, 0)), Me.BoxPaddingBottom, BoxPaddingBottomUnit)
+              loadUnits(ts(If(ts.Length > 3, 3, 1)), Me.BoxPaddingLeft, BoxPaddingLeftUnit)
               BoxPadding.Checked = False
               StyleAtt = SetStyleProperty(StyleAtt, "padding", atributes(1))
             End If
@@ -161,7 +162,7 @@ Partial Public Class StyleDialog
                   loadUnits(ts(rin), layoutLeft, layoutLeftUnit)
               End Select
             Next
-            StyleAtt = SetStyleProperty(StyleAtt, "clip", "rec(" & atributes(1) & ")")
+            StyleAtt = SetStyleProperty(StyleAtt, "clip", atributes(1))
         End Select
       End If
     Next
@@ -179,7 +180,7 @@ Partial Public Class StyleDialog
     Dim unitLen As Integer = 2 'below searches for 'px'
     ' A percent sign is one character long; every other unit is assumed to be two.
     If nVal.EndsWith("%") Then unitLen = 1
-    val = Mid(nVal, 1, nVal.Length - unitLen)
+    val = Mid(nVal, 1, Math.Max(nVal.Length - unitLen, 0))
     If IsNumeric(val) Then
       txt.Text = val
       Dim Uni As String = Mid(nVal, val.Length + 1, unitLen)
@@ -393,7 +394,7 @@ Partial Public Class StyleDialog
 
   Sub loadFonts(ByVal fnts As String)
     Dim i() As String = Split(fnts, ":")
-    Select Case i(0)
+    Select Case Trim(i(0))
       Case "font-family"
         FontDropList.Text = Trim(i(1))
         StyleAtt = SetStyleProperty(StyleAtt, "font-family", i(1))

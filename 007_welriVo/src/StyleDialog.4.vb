@@ -639,13 +639,13 @@ Partial Public Class StyleDialog
 
     Private Sub backgroundxPosition_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backgroundxPosition.TextChanged
 
-        StyleAtt = SetStyleProperty(StyleAtt, "background-position", Me.backgroundxPosition.Text)
+        StyleAtt = SetStyleProperty(StyleAtt, "background-position", Trim(Me.backgroundxPosition.Text & " " & Me.backgroundyPosition.Text))
 
     End Sub
 
     Private Sub backgroundyPosition_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backgroundyPosition.TextChanged
 
-        StyleAtt = SetStyleProperty(StyleAtt, "background-position", Me.backgroundyPosition.Text)
+        StyleAtt = SetStyleProperty(StyleAtt, "background-position", Trim(Me.backgroundxPosition.Text & " " & Me.backgroundyPosition.Text))
 
     End Sub
 
@@ -919,7 +919,7 @@ Partial Public Class StyleDialog
     End Sub
 
     Private Sub whitespace_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles whitespace.LostFocus
-        StyleAtt = SetStyleProperty(StyleAtt, "white-spacing", whitespace.Text)
+        StyleAtt = SetStyleProperty(StyleAtt, "white-space", whitespace.Text)
     End Sub
 
     Private Sub wordspace_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles wordspace.TextChanged

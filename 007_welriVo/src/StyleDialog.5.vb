@@ -111,7 +111,7 @@ Partial Public Class StyleDialog
             clearborderStyle()
         ElseIf (BorderWidth.Checked = True) Then
             ' border width
-            StyleAtt = SetStyleProperty(StyleAtt, "border-width", BorderWidthTop.Text)
+            StyleAtt = SetStyleProperty(StyleAtt, "border-width", Topborderwidth)
             If BorderStyle.Checked = True Or BorderColor.Checked = True Then
                 StyleAtt = SetStyleProperty(StyleAtt, "border", "")
                 If BorderStyle.Checked = True Then
@@ -141,6 +141,7 @@ Partial Public Class StyleDialog
             ' different case
             Dim borderW As String = GetUnit(BorderWidthTop.Text, BorderWidthTopUnit.Text) & " " & GetUnit(BorderWidthRight.Text, BorderWidthRightUnit.Text) & " " & GetUnit(BorderWidthBottom.Text, BorderWidthBottomUnit.Text) & " " & GetUnit(BorderWidthLeft.Text, BorderWidthLeftUnit.Text)
             StyleAtt = SetStyleProperty(StyleAtt, "border-width", borderW)
+            clearborderwidth()
         Else
             ' Some width is blank, so width is written per side. A blank side still gets an entry,
             ' because GetUnit returns "" for empty text.
@@ -170,7 +171,7 @@ Partial Public Class StyleDialog
             If BorderWidth.Checked = True Or BorderColor.Checked = True Then
                 StyleAtt = SetStyleProperty(StyleAtt, "border", "")
                 If BorderWidth.Checked = True Then
-                    StyleAtt = SetStyleProperty(StyleAtt, "border-width", BorderWidthTop.Text)
+                    StyleAtt = SetStyleProperty(StyleAtt, "border-width", Topborderwidth)
                 ElseIf BorderWidthTop.Text.Length > 0 And BorderWidthRight.Text.Length > 0 And BorderWidthBottom.Text.Length > 0 And BorderWidthLeft.Text.Length > 0 Then
                     Dim borders As String = GetUnit(BorderWidthTop.Text, BorderWidthTopUnit.Text) & " " & GetUnit(BorderWidthRight.Text, BorderWidthRightUnit.Text) & " " & GetUnit(BorderWidthBottom.Text, BorderWidthBottomUnit.Text) & " " & GetUnit(BorderWidthLeft.Text, BorderWidthLeftUnit.Text)
                     StyleAtt = SetStyleProperty(StyleAtt, "border-width", borders)
@@ -216,10 +217,10 @@ Partial Public Class StyleDialog
         ElseIf (BorderColor.Checked = True) Then
             ' border color
             StyleAtt = SetStyleProperty(StyleAtt, "border-color", BorderColorTop.Text)
-            If BorderWidth.Checked = True Or BorderColor.Checked = True Then
+            If BorderWidth.Checked = True Or BorderStyle.Checked = True Then
                 StyleAtt = SetStyleProperty(StyleAtt, "border", "")
                 If BorderWidth.Checked = True Then
-                    StyleAtt = SetStyleProperty(StyleAtt, "border-width", BorderWidthTop.Text)
+                    StyleAtt = SetStyleProperty(StyleAtt, "border-width", Topborderwidth)
                 ElseIf BorderWidthTop.Text.Length > 0 And BorderWidthRight.Text.Length > 0 And BorderWidthBottom.Text.Length > 0 And BorderWidthLeft.Text.Length > 0 Then
                     Dim borders As String = GetUnit(BorderWidthTop.Text, BorderWidthTopUnit.Text) & " " & GetUnit(BorderWidthRight.Text, BorderWidthRightUnit.Text) & " " & GetUnit(BorderWidthBottom.Text, BorderWidthBottomUnit.Text) & " " & GetUnit(BorderWidthLeft.Text, BorderWidthLeftUnit.Text)
                     StyleAtt = SetStyleProperty(StyleAtt, "border-width", borders)

@@ -42,7 +42,7 @@ Public Class TableDialog
                 word = stp(i).Split("="c)
                 If word(0) = pname Then
                     word(1) = ("""" & nvalue & """")
-                    stp(i) = (" " & pname & "=" & """" & nvalue & """")
+                    stp(i) = (pname & "=" & """" & nvalue & """")
                     PropExist = True
 
                     Exit For

@@ -231,9 +231,9 @@ Partial Public Class mailallclients
 
         Dim tf As List(Of MailTextField) = iVes.GetTextField()
         For Each mtf As MailTextField In tf
-            ' Every field whose code contains "Send_" plus the caption is inserted, each after its
-            ' own SetUndo call. A caption that is a prefix of another field's name matches both.
-            If mtf.Code.Contains("Send_" & tsm.Text) = True Then
+            ' The field whose code holds "Send_" plus the caption and its closing brace is inserted,
+            ' after its own SetUndo call.
+            If mtf.Code.Contains("Send_" & tsm.Text & "}") = True Then
                 SetUndo()
                 MailBody.SelectedText = mtf.Code
             End If

@@ -444,13 +444,13 @@ Partial Public Class mailallclients
                 ' IndexOf gives -1 when there is no style attribute, and position 0 is always the
                 ' "<", so only a positive value means the attribute exists.
                 If spos > 0 Then
-                    ' fstyle starts just after style=" and stops one character before the closing
-                    ' quote. For <span style="a:b;"> spos is 6 and fstyle is "a:b", so the
-                    ' trailing ";" stays in the tag.
-                    Dim fstyle = Mid(ptag, spos + 8, ptag.LastIndexOf("""") - (spos + 8))
+                    ' fstyle is the value between the quotes of style=, without a trailing ";". For
+                    ' <span style="a:b;"> spos is 6 and fstyle is "a:b", so the trailing ";" stays
+                    ' in the tag.
+                    Dim fstyle = Mid(ptag, spos + 8, ptag.IndexOf("""", spos + 7) - (spos + 7)).TrimEnd(";"c)
                     Dim tagstyle = fstyle.Split(";")
                     tagstyle = SetStyleProperty(tagstyle, "font-family", FontDialog1.Font.FontFamily.Name)
-                    tagstyle = SetStyleProperty(tagstyle, "font-size", FontDialog1.Font.Size)
+                    tagstyle = SetStyleProperty(tagstyle, "font-size", FontDialog1.Font.Size & "px")
                     tagstyle = SetStyleProperty(tagstyle, "color", FontDialog1.Color.Name)
                     For i = 0 To UBound(tagstyle)
                         newtag = newtag & tagstyle(i) & ";"
@@ -552,12 +552,12 @@ Partial Public Class mailallclients
                     Dim d As Integer = -1
                     Dim dx = -1
                     Do
-                        ' Start dx + 1 plus this count always ends the search window at
-                        ' SelectionStart + TagName.Length + 3, so a tag opening at the caret is
-                        ' still counted. For "p" with the caret at 40, every search stops before
-                        ' index 44.
-                        dx = MailBody.Text.IndexOf("<" & tag.TagName, dx + 1, MailBody.SelectionStart - dx + tag.TagName.Length + 2)
-                        If dx > -1 Then
+                        ' Start dx + 1 plus this count ends the search window at SelectionStart +
+                        ' TagName.Length + 3, or at the end of the text, so a tag opening at the
+                        ' caret is still counted. For "p" with the caret at 40, every search stops
+                        ' before index 44. A longer name that starts with this one is not counted.
+                        dx = MailBody.Text.IndexOf("<" & tag.TagName, dx + 1, Math.Min(MailBody.SelectionStart - dx + tag.TagName.Length + 2, MailBody.Text.Length - dx - 1))
+                        If dx > -1 AndAlso Not Mid(MailBody.Text, dx + tag.TagName.Length + 2, 1) Like "[A-Za-z0-9]" Then
                             d = d + 1
                         End If
                     Loop Until dx < 0
@@ -671,7 +671,8 @@ Partial Public Class mailallclients
     Private Sub MailBody_DragDrop(sender As System.Object, e As System.Windows.Forms.DragEventArgs) Handles MailBody.DragDrop
         If e.Data.GetDataPresent(DataFormats.Text) Then
             Dim varContents As Object = e.Data.GetData(DataFormats.Text)
-            MailBody.Text.Insert(MailBody.SelectionStart, CStr(varContents))
+            MailBody.SelectionLength = 0
+            MailBody.SelectedText = CStr(varContents)
         End If
     End Sub
 

@@ -211,8 +211,9 @@ Partial Public Class mailallclients
                 ' Mid from position 4 keeps whatever follows "<hN", such as attributes and ">". So
                 ' "<h2 id=x>" becomes "<h3 id=x>" when index 3 is chosen.
                 headsize = "<h" & headinglist.SelectedIndex & Mid(tagout, 4)
-                MailBody.SelectedText = headsize & tagin & "</h" & headinglist.SelectedIndex & ">"
-                SelectTag(MailBody.SelectedText)
+                newhead = headsize & tagin & "</h" & headinglist.SelectedIndex & ">"
+                MailBody.SelectedText = newhead
+                SelectTag(newhead)
             ElseIf fullTag.StartsWith("<") And fullTag.EndsWith(">") Then
                 newhead = "<h" & headinglist.SelectedIndex & ">" & fullTag & "</h" & headinglist.SelectedIndex & ">"
                 MailBody.SelectedText = newhead
@@ -244,7 +245,8 @@ Partial Public Class mailallclients
                 tagin2 = Mid(fullTag, tagout2.Length + 1, j2)
                 SetUndo()
                 MailBody.SelectedText = tagin2
-                SelectTag(MailBody.SelectedText)
+                SelectTag(tagin2)
+                WebBrowser1.DocumentText = iVes.SetMailTextField(MailBody.Text)
             End If
         End If
 
@@ -340,7 +342,7 @@ Partial Public Class mailallclients
     End Sub
 
     Private Sub PasswordFieldToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasswordFieldToolStripMenuItem.Click
-        SelectNewTag("<input id=""Password1"" type=""password"" value=""password"" />")
+        SelectNewTag("<input id=""" & GetIdName("Password") & """ type=""password"" value=""password"" />")
         MailBody.SelectionColor = Color.BlueViolet
         SetLastInsert("password")
     End Sub

@@ -136,13 +136,12 @@ Partial Public Class mailallclients
         Dim retval As Boolean = False
         For Each stg As String In {"<img", "<br", "<hr", "<input", "<param", "<link", "<meta"}
             If tagname.ToLower = stg Then
-                Dim lx As Integer = MailBody.Text.IndexOf("/>", start)
+                Dim lx As Integer = MailBody.Text.IndexOf(">", start)
                 If lx > 0 Then
                     ' start is one past the 0-based index of "<". The selection runs from "<"
-                    ' through the first "/>" after it. For example, "<br/>" at index 10 gives
-                    ' start 11, lx 13 and Select(10, 5). Tags not written with "/>" are not
-                    ' matched here.
-                    Me.MailBody.Select(start - 1, lx + 3 - (start))
+                    ' through the tag's own ">", written "/>" or not. For example, "<br/>" at index
+                    ' 10 gives start 11, lx 14 and Select(10, 5).
+                    Me.MailBody.Select(start - 1, lx + 2 - (start))
                     If Not (GetCssStyleFromTag(Me.MailBody.SelectedText)) Then
                         Me.cssstyles.SelectedIndex = 0
                         Me.ApplyStyleToolStripMenuItem.Enabled = False
@@ -551,7 +550,7 @@ Partial Public Class mailallclients
         If beg > -1 Then
             fin = _MailBody.Text.IndexOf("</head>")
             If fin > -1 Then
-                header = Mid(_MailBody.Text, beg, fin + 8 - beg)
+                header = Mid(_MailBody.Text, beg + 1, fin + 7 - beg)
             End If
         End If
         Return header
@@ -565,7 +564,7 @@ Partial Public Class mailallclients
         If beg > -1 Then
             ed = _MailBody.Text.IndexOf("</body>")
             If ed > -1 Then
-                body = Mid(_MailBody.Text, beg, ed + 8 - beg)
+                body = Mid(_MailBody.Text, beg + 1, ed + 7 - beg)
             End If
         End If
         Return body
@@ -594,7 +593,7 @@ Partial Public Class mailallclients
         Me.MailBody.SelectionLength = 0
         Me.MailBody.SelectedText = tgnam
         ftg = Me.MailBody.SelectionStart - tgnam.Length
-        Me.MailBody.Select(ftg + 1, tgnam.Length)
+        Me.MailBody.Select(ftg, tgnam.Length)
         GetSelectedTag()
         Me.WebBrowser1.DocumentText = iVes.SetMailTextField(Me.MailBody.Text)
     End Sub
@@ -663,9 +662,9 @@ Partial Public Class mailallclients
                 Dim lnm As Integer = starttag.IndexOf("style=")
 
                 If lnm > 0 Then
-                    ' This expects a double-quoted style value closed by the last quote in the
-                    ' start tag.
-                    Dim foundstyl As String = Mid(starttag, lnm + 8, starttag.LastIndexOf(Chr(34)) - (lnm + 8))
+                    ' This expects a double-quoted style value, closed by the next quote. A
+                    ' trailing ";" stays in the tag.
+                    Dim foundstyl As String = Mid(starttag, lnm + 8, starttag.IndexOf(Chr(34), lnm + 7) - (lnm + 7)).TrimEnd(";"c)
                     Dim stl() As String = foundstyl.Split(";")
                     ' SetStyleProperty may grow the array by ReDim Preserve, so the returned array
                     ' must be used.

@@ -22,13 +22,15 @@ Partial Public Class mailallclients
         rb.SelectionColor = Color.Blue
         Do
             ix = rb.Text.IndexOf("<input", tmpix)
-            If ix > 0 Then
-                ' The end is one past "/>". Example: "<input a/>" at 10 has "/>" at 18, giving
-                ' tmpix 20 and a selection of 10 characters.
-                tmpix = rb.Text.IndexOf("/>", ix) + 2
+            If ix > -1 Then
+                ' The end is one past the tag's ">", written "/>" or not. Example: "<input a/>"
+                ' at 10 has ">" at 19, giving tmpix 20 and a selection of 10 characters.
+                tmpix = rb.Text.IndexOf(">", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix, tmpix - ix)
                     rb.SelectionColor = Color.BlueViolet
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -36,14 +38,18 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<textarea", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf(">", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix, tmpix - ix)
                     rb.SelectionColor = Color.BlueViolet
                     ix = rb.Text.IndexOf("</textarea>", tmpix + 1)
-                    rb.Select(ix, "</textarea>".Length)
-                    rb.SelectionColor = Color.BlueViolet
+                    If ix > -1 Then
+                        rb.Select(ix, "</textarea>".Length)
+                        rb.SelectionColor = Color.BlueViolet
+                    End If
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -51,14 +57,18 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<select", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf(">", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix, tmpix - ix)
                     rb.SelectionColor = Color.BlueViolet
                     ix = rb.Text.IndexOf("</select>", tmpix + 1)
-                    rb.Select(ix, "</select>".Length)
-                    rb.SelectionColor = Color.BlueViolet
+                    If ix > -1 Then
+                        rb.Select(ix, "</select>".Length)
+                        rb.SelectionColor = Color.BlueViolet
+                    End If
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -66,7 +76,7 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<a", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf(">", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix, tmpix - ix)
@@ -83,14 +93,16 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<br", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 ' The end is set two past ">" and the length subtracts one, so the selection ends
                 ' on ">". Example: "<br>" at 5 has ">" at 8, giving tmpix 10 and length 10 - 1 - 5
                 ' = 4.
                 tmpix = rb.Text.IndexOf(">", ix) + 2
-                If tmpix > 0 Then
+                If tmpix > 1 Then
                     rb.Select(ix, tmpix - 1 - ix)
                     rb.SelectionColor = Color.PowderBlue
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -98,11 +110,13 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<hr", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf(">", ix) + 2
-                If tmpix > 0 Then
+                If tmpix > 1 Then
                     rb.Select(ix, tmpix - 1 - ix)
                     rb.SelectionColor = Color.MediumTurquoise
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -110,14 +124,18 @@ Partial Public Class mailallclients
         tmpix = 0
         Do
             ix = rb.Text.IndexOf("<div", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf(">", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix, tmpix - 1 - ix)
                     rb.SelectionColor = Color.Brown
                     ix = rb.Text.IndexOf("</div>", tmpix)
-                    rb.Select(ix, "</div>".Length)
-                    rb.SelectionColor = Color.Brown
+                    If ix > -1 Then
+                        rb.Select(ix, "</div>".Length)
+                        rb.SelectionColor = Color.Brown
+                    End If
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -135,6 +153,8 @@ Partial Public Class mailallclients
                         rb.Select(ix, "</span>".Length)
                         rb.SelectionColor = Color.RosyBrown
                     End If
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -242,6 +262,7 @@ Partial Public Class mailallclients
                             ' each search at "</script>".
                             tmp = rb.Find(ar1(y), tmp, ix, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight Or RichTextBoxFinds.WholeWord)
                             If tmp > -1 Then
+                                rb.Select(tmp, ar1(y).Length)
                                 rb.SelectionColor = Color.Blue
                                 ' Advancing by the word length moves the next Find past this
                                 ' match, so the loop ends when Find returns -1.
@@ -258,6 +279,7 @@ Partial Public Class mailallclients
                         Do
                             tmp2 = rb.Find(ar2(y1), tmp2, ix, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight Or RichTextBoxFinds.WholeWord)
                             If tmp2 > -1 Then
+                                rb.Select(tmp2, ar2(y1).Length)
                                 rb.SelectionColor = Color.DarkCyan
                                 tmp2 = tmp2 + ar2(y1).Length
                             End If
@@ -312,6 +334,7 @@ Partial Public Class mailallclients
             Do
                 tmp3 = rb.Find(atribar(z), tmpix, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
                 If tmp3 > -1 Then
+                    rb.Select(tmp3, atribar(z).Length)
                     rb.SelectionColor = Color.Purple
                     tmpix = tmp3 + atribar(z).Length
                 End If
@@ -329,6 +352,7 @@ Partial Public Class mailallclients
                 Do
                     tmp4 = rb.Find(ar(x), tmpix, RichTextBoxFinds.NoHighlight Or RichTextBoxFinds.MatchCase)
                     If tmp4 > -1 Then
+                        rb.Select(tmp4, ar(x).Length)
                         rb.SelectionColor = Color.Red
                         tmpix = tmp4 + ar(x).Length
                     End If
@@ -376,11 +400,13 @@ Partial Public Class mailallclients
             ' Only the text inside the brackets turns black. Example: "[Name]" at 10 has "]" at
             ' 15, giving tmpix 16, which selects 11 with length 16 - 2 - 10 = 4, which is "Name".
             ix = rb.Text.IndexOf("[", tmpix)
-            If ix > 0 Then
+            If ix > -1 Then
                 tmpix = rb.Text.IndexOf("]", ix) + 1
                 If tmpix > 0 Then
                     rb.Select(ix + 1, tmpix - 2 - ix)
                     rb.SelectionColor = Color.Black
+                Else
+                    Exit Do
                 End If
             End If
         Loop Until (ix < 0)
@@ -612,7 +638,7 @@ Partial Public Class mailallclients
                 For j = 0 To tag(i).StyleNames.Count - 1
                     If tag(i).StyleNames(j).Name = stylename Then
                     tag(i).StyleNames(j) = tmpcss
-                    SaveCss(tag(i))
+                    SaveCss(tag(i), i)
                     found = True
                     Exit For
                 End If
@@ -675,9 +701,10 @@ Partial Public Class mailallclients
 
 
     Public Sub RemoveStyle(ByVal stylname As String)
-        ' This takes the first occurrence of the name anywhere in the text. It deletes from the
-        ' start of that line through the character after the next "}".
-        Dim ix1 As Integer = MailBody.Text.IndexOf(stylname)
+        ' This takes the first rule of that name, the name first on its line before "{". It
+        ' deletes from the start of that line through the character after the next "}".
+        Dim rule As Match = Regex.Match(MailBody.Text, "^[ \t]*" & Regex.Escape(stylname) & "\s*\{", RegexOptions.Multiline)
+        Dim ix1 As Integer = If(rule.Success, rule.Index + rule.Value.IndexOf(stylname), -1)
         If ix1 > -1 Then
             MailBody.SelectionStart = ix1
             Dim selstart1 As Integer = MailBody.GetFirstCharIndexOfCurrentLine
@@ -696,12 +723,16 @@ Partial Public Class mailallclients
         End If
     End Sub
 
-    Public Sub SaveCss(ByVal css As HtmlTagSet.StyleBlock)
+    Public Sub SaveCss(ByVal css As HtmlTagSet.StyleBlock, Optional ByVal block As Integer = 0)
         Dim tmpix1 As Integer = 0
         Dim ix As Integer = 0
         ' The undo point is taken before either insert path changes the text.
         SetUndo()
+        ' block counts the style tags from 0, in the order GetStyleTag lists them.
         ix = MailBody.Text.IndexOf("<style")
+        For n As Integer = 1 To block
+            ix = MailBody.Text.IndexOf("<style", ix + 1)
+        Next
         If ix > 0 Then
             MailBody.SelectionStart = ix
             ' The block built from css replaces whatever GetSelectedTag leaves selected at the
@@ -736,7 +767,7 @@ Partial Public Class mailallclients
                         Dim results As DialogResult = sytleform.ShowDialog
                         If results = System.Windows.Forms.DialogResult.OK Then
                             style.StyleNames(i) = sytleform.cStyleName
-                            SaveCss(style)
+                            SaveCss(style, tag.IndexOf(style))
 
                             SetStyleTag()
                         End If

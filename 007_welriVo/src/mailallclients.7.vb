@@ -229,9 +229,9 @@ Partial Public Class mailallclients
                                 ' instead. That child exists because the check above found
                                 ' children.
                                 If HTag.Children(0).TagName = "TBODY" Then
-                                    tX = MailBody.Find("<" & HTag.Children(0).Children(0).TagName.ToLower, ttag, RichTextBoxFinds.MatchCase)
+                                    tX = MailBody.Find("<" & HTag.Children(0).Children(0).TagName.ToLower, ttag, RichTextBoxFinds.None)
                                 Else
-                                    tX = MailBody.Find("<" & HTag.Children(0).TagName.ToLower, ttag, RichTextBoxFinds.MatchCase)
+                                    tX = MailBody.Find("<" & HTag.Children(0).TagName.ToLower, ttag, RichTextBoxFinds.None)
                                 End If
                                 MailBody.SelectionStart = tX
                                 Dim oTag As String = GetSelectedTag()
@@ -488,21 +488,24 @@ Partial Public Class mailallclients
                 If Hproperty = "style" Then
                     If e.Style IsNot Nothing Then
                         If e.Style.Length > 0 Then
-                            ' The whole style text is lower-cased, including any url() paths or
-                            ' font names.
-                            tag &= " style=""" & LCase(e.Style) & """"
+                            ' The property names are lower-cased; values such as url() paths keep
+                            ' their case.
+                            tag &= " style=""" & Regex.Replace(e.Style, "[^;:]+(?=:)", Function(m As Match) LCase(m.Value)) & """"
                         End If
                     End If
                 ElseIf Hproperty = "class" Then
                     Dim indclose As Integer = e.OuterHtml.IndexOf(">")
                     If indclose > -1 Then
 
-                        ' The class value is cut from the raw opening tag text and ends at the
-                        ' next space or at ">".
+                        ' The class value is cut from the raw opening tag text. A quoted value
+                        ' ends at its closing quote, any other at the next space or at ">".
                         Dim indt As Integer = e.OuterHtml.IndexOf("class=", 1, indclose)
                         If indt > -1 Then
                             Dim spcindx As Integer = e.OuterHtml.IndexOf(" ", indt + 6, indclose - (indt + 6))
-                            If spcindx > -1 Then
+                            Dim quote As String = Mid(e.OuterHtml, indt + 7, 1)
+                            If quote = """" Or quote = "'" Then
+                                tag &= " " & Hproperty & "=""" & Mid(e.OuterHtml, indt + 8, e.OuterHtml.IndexOf(quote, indt + 7) - (indt + 7)) & """"
+                            ElseIf spcindx > -1 Then
                                 ' Example: for <div class=box>, indclose is 14 and indt is 5; Mid
                                 ' is 1-based, so starting at 12 with length 3 yields box.
                                 tag &= " " & Hproperty & "=""" & Mid(e.OuterHtml, indt + 7, spcindx - (indt + 6)) & """"
@@ -535,7 +538,7 @@ Partial Public Class mailallclients
                             Dim ind As Integer = e.OuterHtml.IndexOf(">")
                             If ind > -1 Then
                                 Dim indt As Integer = e.OuterHtml.IndexOf(TName) + (TName.Length)
-                                Dim atr As String = Mid(e.OuterHtml, indt, ind - indt)
+                                Dim atr As String = Mid(e.OuterHtml, indt + 1, ind - indt)
                                 ' Attributes are split on spaces and then on "=", so a handler
                                 ' value is kept only up to its first space or its next "=".
                                 Dim angs() As String = atr.Split(" "c)

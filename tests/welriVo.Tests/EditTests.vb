@@ -39,6 +39,12 @@ Public Class EditTests
         Assert.Equal("<p>one </p>", main.MailBody.Text.TrimEnd())
         main.SelectAllToolStripMenuItem.PerformClick()
         Assert.Equal(main.MailBody.Text, main.MailBody.SelectedText)
+
+        ' Text dragged onto the body goes in at the caret.
+        Body("<p>one</p>", 6)
+        Dim onDrop = GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance)
+        onDrop.Invoke(main.MailBody, {New DragEventArgs(New DataObject(DataFormats.Text, " two"), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)})
+        Assert.Equal("<p>one two</p>", main.MailBody.Text)
     End Sub
 
     <Fact>
@@ -84,9 +90,11 @@ Public Class EditTests
         main.MailBody.Select(main.MailBody.Text.IndexOf("</p>"), 0)
         main.GetSelectedTag()
         Assert.Equal(0, main.MailBody.SelectionLength)
-        ' Self-closing tags end at their "/>".
+        ' Self-closing tags end at their "/>", or their ">" when written without a slash.
         Body("<p><br/>x</p>", 3)
         Assert.Equal("<br/>", main.GetSelectedTag())
+        Body("<p><br>x<hr/></p>", 3)
+        Assert.Equal("<br>", main.GetSelectedTag())
     End Sub
 
     <Fact>
@@ -101,6 +109,18 @@ Public Class EditTests
         Assert.Equal(Color.Blue, colourAt(1))
         Assert.Equal(Color.Black, colourAt(main.MailBody.Text.IndexOf("Hello")))
         Assert.Equal(Color.DarkOliveGreen, colourAt(main.MailBody.Text.IndexOf("x")))
+        Assert.Equal(Color.Red, colourAt(main.MailBody.Text.IndexOf("id=")))
+
+        Body("<body onclick=""go()""><script> var n</script><p>x</p></body>", 0)
+        main.HighlightIns()
+        Assert.Equal(Color.Purple, colourAt(main.MailBody.Text.IndexOf("onclick")))
+        Assert.Equal(Color.Blue, colourAt(main.MailBody.Text.IndexOf("var")))
+
+        ' Tags that lack their end, or start the text, end their pass instead of holding the editor.
+        Body("<div><input type=""text""><p>Price [approx <span a</p></div>", 0)
+        main.HighlightIns()
+        Assert.Equal(Color.BlueViolet, colourAt(main.MailBody.Text.IndexOf("type")))
+        Assert.Equal(Color.Brown, colourAt(1))
     End Sub
 
     <Fact>

@@ -44,6 +44,14 @@ Public Class ImageHostTests
             panel.ListView1.Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "top.png").Selected = True
             panel.btnOK.PerformClick()
             Assert.Equal("http://127.0.0.1/img/top.png", panel.SelectedImage)
+
+            ' A delete or download that the server refuses is reported in the panel.
+            panel.DeleteFile("gone.png")
+            Assert.Contains("550", panel.StatusText.Text)
+            panel.StatusText.Text = ""
+            Answer.NextWindow(Of Form)(Sub(f) Answer.Click(f, "Save"))
+            panel.DownLoadFileFTP("gone.png")
+            Assert.Contains("550", panel.StatusText.Text)
         End Using
     End Sub
 

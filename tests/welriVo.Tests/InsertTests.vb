@@ -26,6 +26,24 @@ Public Class InsertTests
         main.btnHyperLink.PerformClick()
         Assert.Equal("<body><p><a id=""Hlink_1"" href=""http://shop.example/"">Visit us</a></p></body>", main.MailBody.Text)
 
+        ' The link type swaps the scheme and keeps the rest of the address; the anchor keeps its
+        ' other attributes.
+        Dim anchor = "<a href=""http://a.example/"" rel=""nofollow"">Visit</a>"
+        Body("<body><p>" & anchor & "</p></body>", anchor)
+        Dim typed As New List(Of String)
+        Answer.NextWindow(Of LinkDialog)(Sub(d)
+                                             d.hlinkUrl.Text = "http://shop.example/offers?id=1"
+                                             d.aType.SelectedIndex = d.aType.Items.IndexOf("https:")
+                                             typed.Add(d.hlinkUrl.Text)
+                                             d.hlinkUrl.Text = "shop.example/offers"
+                                             d.aType.SelectedIndex = 0
+                                             typed.Add(d.hlinkUrl.Text)
+                                             d.OK_Button.PerformClick()
+                                         End Sub)
+        main.btnHyperLink.PerformClick()
+        Assert.Equal({"https://shop.example/offers?id=1", "shop.example/offers"}, typed)
+        Assert.Equal("<body><p><a href=""shop.example/offers"" rel=""nofollow"">Visit</a></p></body>", main.MailBody.Text)
+
         Body("<body><p>x</p></body>", "x")
         Answer.NextWindow(Of PictureDialog)(Sub(d)
                                                 d.ImageUrl.Text = "http://shop.example/logo.png"
@@ -68,6 +86,7 @@ Public Class InsertTests
         main.MailBody.Select(main.MailBody.SelectionStart + 2, 0)
         main.ButtonToolStripMenuItem.PerformClick()
         Assert.Contains("Hi<input id=""Button1"" type=""button"" value=""button"" /></p>", main.MailBody.Text)
+        Assert.Equal("<input id=""Button1"" type=""button"" value=""button"" />", main.MailBody.SelectedText)
 
         Body("<body><p>a</p></body>", "a")
         main.MailBody.Select(main.MailBody.SelectionStart + 1, 0)
@@ -118,5 +137,20 @@ Public Class InsertTests
         Answer.NextWindow(Of Form)(Sub(f) Answer.Click(f, "OK"))
         main.btnTextColor.PerformClick()
         Assert.Matches("^<p><span id=""Label1"" style=""color: [#\w]+"">word</span></p>$", main.MailBody.Text)
+
+        ' A span's own style is edited in place, whether or not it ends in ";" or is followed by
+        ' other attributes.
+        Dim span = "<span style=""color: red"" id=""s1"">word</span>"
+        Body("<p>" & span & "</p>", span)
+        Answer.NextWindow(Of Form)(Sub(f) Answer.Click(f, "OK"))
+        main.btnFont.PerformClick()
+        Dim font = main.FontDialog1.Font
+        Assert.Equal("<p><span style=""color: " & main.FontDialog1.Color.Name & ";font-family: " & font.FontFamily.Name & ";font-size: " & font.Size & "px"" id=""s1"">word</span></p>", main.MailBody.Text)
+
+        span = "<span style=""color: red"">word</span>"
+        Body("<p>" & span & "</p>", span)
+        Answer.NextWindow(Of Form)(Sub(f) Answer.Click(f, "OK"))
+        main.btnTextColor.PerformClick()
+        Assert.Equal("<p><span style=""color: " & main.ColorDialog1.Color.Name & """>word</span></p>", main.MailBody.Text)
     End Sub
 End Class

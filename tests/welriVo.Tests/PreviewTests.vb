@@ -21,6 +21,11 @@ Public Class PreviewTests
         File.Delete(log)
         StartWith(mail)
 
+        ' The working folder may have moved, as a file dialog moves it, to one with its own data\.
+        Dim elsewhere = Path.Combine(Path.GetTempPath(), "elsewhere")
+        Directory.CreateDirectory(Path.Combine(elsewhere, "data"))
+        File.Copy(Path.Combine("data", "footer.htm"), Path.Combine(elsewhere, "data", "footer.htm"), True)
+        Directory.SetCurrentDirectory(elsewhere)
         main.InternetExplorerToolStripMenuItem1.PerformClick()
         Dim temp = Path.Combine(Application.StartupPath, "Temp", "preview.htm")
         Assert.Equal(iVes.BuildEmail(body), File.ReadAllText(temp))

@@ -36,6 +36,11 @@ Public Class StyleTests
         Assert.Contains("        .promo {" & vbLf & "            background-color: yellow;" & vbLf & "        }", main.MailBody.Text)
         Assert.Contains("        .title {" & vbLf & "            color: red;", main.MailBody.Text)
         Assert.Equal({"Style Names", ".title", ".promo"}, StyleNames())
+
+        ' The head may follow <html> on the same line.
+        main.MailBody.Text = "<html><head><style type=""text/css"">.a { color: red; }</style></head><body></body></html>"
+        main.LoadCssNames()
+        Assert.Equal({"Style Names", ".a"}, StyleNames())
     End Sub
 
     <Fact>
@@ -58,6 +63,69 @@ Public Class StyleTests
         main.RemoveStyleToolStripMenuItem.PerformClick()
         Assert.DoesNotContain(".title {", main.MailBody.Text)
         Assert.Equal({"Style Names"}, StyleNames())
+    End Sub
+
+    <Fact>
+    Public Sub AStyleOfASecondBlockIsModifiedAndRemovedInThatBlock()
+        Open()
+        Dim second = "    <style type=""text/css"">" & vbLf & "        p {" & vbLf & "            margin: 10px;" & vbLf & "        }" & vbLf & "    </style>" & vbLf
+        main.MailBody.Text = Page.Replace("</head>", second & "</head>")
+        main.LoadCssNames()
+        Assert.Equal({"Style Names", ".title", "p"}, StyleNames())
+        main.cssstyles.SelectedIndex = 2
+        Answer.NextWindow(Of StyleDialog)(Sub(d)
+                                              d.BackgroundColor.Text = "white"
+                                              d.OK_Button.PerformClick()
+                                          End Sub)
+        main.ModifyStyleToolStripMenuItem.PerformClick()
+        Assert.Contains(".title {" & vbLf & "            color: red;" & vbLf & "        }", main.MailBody.Text)
+        Assert.Contains("p {" & vbLf & "            margin: 10px;" & vbLf & "            background-color: white;" & vbLf & "        }", main.MailBody.Text)
+
+        main.MailBody.Text = Page.Replace("</head>", second & "</head>")
+        main.LoadCssNames()
+        main.cssstyles.SelectedIndex = 2
+        main.RemoveStyleToolStripMenuItem.PerformClick()
+        Assert.DoesNotContain("p {", main.MailBody.Text)
+        Assert.Contains("    <style type=""text/css"">" & vbLf & "        .title {" & vbLf & "            color: red;" & vbLf & "        }", main.MailBody.Text)
+    End Sub
+
+    Private Shared Sub Raise(ByVal c As Control, ByVal handler As String)
+        GetType(Control).GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    <Fact>
+    Public Sub TheStyleDialogReadsATagsStyleAndWritesItsEditsBack()
+        StartWith()
+        Dim tag = "<p style=""margin: 0 auto; padding: 1px 2px 3px; z-index: 0; font-size: 9px; clip: rect(1px 2px 3px 4px)"">x</p>"
+        main.MailBody.Text = "<body>" & tag & "</body>"
+        main.MailBody.Select(6, tag.Length)
+        Dim loaded As String() = Nothing
+        Dim widths As New List(Of String)
+        Answer.NextWindow(Of StyleDialog)(Sub(d)
+                                              loaded = {d.BoxMarginBottom.Text, d.BoxMarginLeft.Text, d.BoxPaddingBottom.Text, d.BoxPaddingLeft.Text, d.font_size.Text}
+                                              d.backgroundxPosition.Text = "left"
+                                              d.backgroundyPosition.Text = "top"
+                                              d.whitespace.Text = "nowrap"
+                                              Raise(d.whitespace, "OnLostFocus")
+                                              ' One width for every side, then one side, then all four.
+                                              Raise(d.BorderStyle, "OnClick")
+                                              d.BorderWidthTop.Text = "1" : d.BorderWidthTopUnit.Text = "px"
+                                              Raise(d.BorderWidthTop, "OnLostFocus")
+                                              widths.Add(d.StyleString)
+                                              Raise(d.BorderWidth, "OnClick")
+                                              d.BorderWidthRight.Text = "2" : d.BorderWidthBottom.Text = "3" : d.BorderWidthLeft.Text = "4"
+                                              Raise(d.BorderWidthTop, "OnLostFocus")
+                                              widths.Add(d.StyleString)
+                                              d.OK_Button.PerformClick()
+                                          End Sub)
+        main.OpenStyle("")
+        Assert.Equal({"0", "auto", "3", "2", "9"}, loaded)
+        Assert.Contains("border-width: 1px;", widths(0))
+        Assert.Contains("border-width: 1px 2px 3px 4px;", widths(1))
+        Assert.DoesNotContain("border-top-width", widths(1))
+        For Each kept In {"margin: 0 auto;", "padding: 1px 2px 3px;", "z-index: 0;", "font-size: 9px;", "clip: rect(1px 2px 3px 4px);", "background-position: left top;", "white-space: nowrap;"}
+            Assert.Contains(kept, main.MailBody.Text)
+        Next
     End Sub
 End Class
 
