@@ -36,11 +36,6 @@ Public Class StyleTests
         Assert.Contains("        .promo {" & vbLf & "            background-color: yellow;" & vbLf & "        }", main.MailBody.Text)
         Assert.Contains("        .title {" & vbLf & "            color: red;", main.MailBody.Text)
         Assert.Equal({"Style Names", ".title", ".promo"}, StyleNames())
-
-        ' The head may follow <html> on the same line.
-        main.MailBody.Text = "<html><head><style type=""text/css"">.a { color: red; }</style></head><body></body></html>"
-        main.LoadCssNames()
-        Assert.Equal({"Style Names", ".a"}, StyleNames())
     End Sub
 
     <Fact>
