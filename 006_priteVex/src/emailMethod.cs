@@ -174,23 +174,7 @@ namespace priteVex
 
         public List<string> getBadEmail()
         {
-            List<string> emails = new List<string>();
-            try
-            {
-                StreamReader sr = new StreamReader(befilename);
-                while (sr.Peek() >= 0)
-                {
-                    string email = sr.ReadLine().Trim();
-                    emails.Add(email);
-                }
-                sr.Close();
-            }
-            catch (Exception Ex)
-            {
-                MessageBox.Show(Ex.Message);
-            }
-
-            return emails;
+            return getBadEmailFile(befilename);
         }
 
         public List<string> getBadEmailFile(string filename)

@@ -291,10 +291,11 @@ Partial Public Class mailallclients
             If cb = MsgBoxResult.Cancel Then Exit Sub
             If cb = MsgBoxResult.Yes Then saveMail()
         End If
-        If Not Directory.Exists(Application.StartupPath & "\Temp") Then Directory.CreateDirectory(Application.StartupPath & "\Temp")
-        File.WriteAllText(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
+        Dim temp As String = Application.StartupPath & "\Temp"
+        If Not Directory.Exists(temp) Then Directory.CreateDirectory(temp)
+        File.WriteAllText(temp & "\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
 
-        Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", New Uri(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile)).LocalPath))
+        Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", New Uri(temp & "\" & Path.GetFileName(_mailfile)).LocalPath))
         procStart.EnableRaisingEvents = True
         AddHandler procStart.Exited, AddressOf pc_Exited 'hook up the exited event
         appslist.Add(procStart)

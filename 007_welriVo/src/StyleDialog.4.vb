@@ -637,13 +637,10 @@ Partial Public Class StyleDialog
 
     End Sub
 
-    Private Sub backgroundxPosition_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backgroundxPosition.TextChanged
-
-        StyleAtt = SetStyleProperty(StyleAtt, "background-position", Trim(Me.backgroundxPosition.Text & " " & Me.backgroundyPosition.Text))
-
-    End Sub
-
-    Private Sub backgroundyPosition_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backgroundyPosition.TextChanged
+    ''' <summary>
+    ''' Either box writes the whole position, horizontal then vertical.
+    ''' </summary>
+    Private Sub backgroundPosition_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles backgroundxPosition.TextChanged, backgroundyPosition.TextChanged
 
         StyleAtt = SetStyleProperty(StyleAtt, "background-position", Trim(Me.backgroundxPosition.Text & " " & Me.backgroundyPosition.Text))
 
