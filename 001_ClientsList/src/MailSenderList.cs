@@ -8,52 +8,51 @@ namespace ClientsList
     {
         public ContactList LoadMailistFromString(string maillist)
         {
-            ContactList MailList = new ContactList();
-            string mlist = maillist;
-            string[] arrmlist = mlist.Split(';');
+            ContactList mailList = new ContactList();
+            string[] entries = maillist.Split(';');
             // Split yields one more entry than there are separators, so with a trailing ';' this
             // count equals the number of entries; without one it is one short. Empty entries fail
             // validation and are not counted.
-            MailList.mailStatus.Total = arrmlist.Length - 1;
-            for (int k = 0; k < arrmlist.Length; k++)
+            mailList.mailStatus.Total = entries.Length - 1;
+            for (int k = 0; k < entries.Length; k++)
             {
-                if (arrmlist[k].Contains("<"))
+                if (entries[k].Contains("<"))
                 {
-                    string clean = arrmlist[k].Replace(">", "");
-                    string[] subhead = clean.Split('<');
-                    subhead[1] = subhead[1].Trim();
+                    string clean = entries[k].Replace(">", "");
+                    string[] nameAndEmail = clean.Split('<');
+                    nameAndEmail[1] = nameAndEmail[1].Trim();
                     // Only named entries that fail count as Invalid; malformed bare addresses are
                     // dropped without being counted.
-                    if (IsValidEmail(subhead[1]))
+                    if (IsValidEmail(nameAndEmail[1]))
                     {
-                        Contact Client = new Contact();
-                        Client.Name = subhead[0];
-                        Client.Email = subhead[1];
-                        Client.Status = "ok";
-                        MailList.Contacts.Add(Client);
-                        MailList.mailStatus.Added += 1;
+                        Contact contact = new Contact();
+                        contact.Name = nameAndEmail[0];
+                        contact.Email = nameAndEmail[1];
+                        contact.Status = "ok";
+                        mailList.Contacts.Add(contact);
+                        mailList.mailStatus.Added += 1;
                     }
                     else
                     {
-                        MailList.mailStatus.Invalid++;
+                        mailList.mailStatus.Invalid++;
                     }
                 }
                 else
                 {
-                    arrmlist[k] = arrmlist[k].Trim();
-                    if (IsValidEmail(arrmlist[k]))
+                    entries[k] = entries[k].Trim();
+                    if (IsValidEmail(entries[k]))
                     {
-                        Contact Client = new Contact();
-                        string[] clean = arrmlist[k].Split('@');
-                        Client.Name = clean[0];
-                        Client.Email = arrmlist[k];
-                        Client.Status = "ok";
-                        MailList.Contacts.Add(Client);
-                        MailList.mailStatus.Added += 1;
+                        Contact contact = new Contact();
+                        string[] emailParts = entries[k].Split('@');
+                        contact.Name = emailParts[0];
+                        contact.Email = entries[k];
+                        contact.Status = "ok";
+                        mailList.Contacts.Add(contact);
+                        mailList.mailStatus.Added += 1;
                     }
                 }
             }
-            return MailList;
+            return mailList;
         }
 
         public bool IsValidEmail(string strIn)
