@@ -12,17 +12,17 @@ namespace TrackingApp
         {
             // The key path ends in the version, and the version is also the value name read below,
             // so the link must sit under a value named after the version itself.
-            string lregkey = "SOFTWARE\\Digital River\\SoftwarePassport\\" + publisher + "\\" + appName + "\\" + appVer;
-            string lbuyurl = (string)ReadRegistry(Registry.LocalMachine, lregkey, appVer);
+            string keyPath = "SOFTWARE\\Digital River\\SoftwarePassport\\" + publisher + "\\" + appName + "\\" + appVer;
+            string buyUrl = (string)ReadRegistry(Registry.LocalMachine, keyPath, appVer);
             // A null from the machine-wide read covers a missing key, a missing value or a read
             // error alike.
-            if (lbuyurl == null)
+            if (buyUrl == null)
             {
                 // The current user's settings are checked only when the machine-wide settings give
                 // no link.
-                lbuyurl = (string)ReadRegistry(Registry.CurrentUser, lregkey, appVer);
+                buyUrl = (string)ReadRegistry(Registry.CurrentUser, keyPath, appVer);
             }
-            return lbuyurl;
+            return buyUrl;
         }
 
         public static object ReadRegistry(RegistryKey parentKey, string subKey, string valueName)
