@@ -59,141 +59,141 @@ namespace HtmlTagSet
             SelectedTagString = tagString;
             // epos is the index just past the first '>', so it also marks where the inner text
             // starts. If there is no '>', IndexOf returns -1 and epos becomes 0, which leaves
-            // OpenTag empty.
+            // openTag empty.
             int epos = tagString.IndexOf(">")+1;
-            string OpenTag = tagString.Substring(0, epos);
+            string openTag = tagString.Substring(0, epos);
             // These seven attributes can hold spaces, so their quoted values are taken out before
             // the space split below. For example, style="color: red" yields the value color: red.
-            style = PropertyString("style=", OpenTag);
-            alt = PropertyString("alt=", OpenTag);
-            srcval = PropertyString("src=", OpenTag);
-            codebaseval = PropertyString("codebase=", OpenTag);
-            titleval = PropertyString("title=", OpenTag);
-            standbyval = PropertyString("standby=", OpenTag);
-            classval = PropertyString("class=", OpenTag);
+            style = PropertyString("style=", openTag);
+            alt = PropertyString("alt=", openTag);
+            srcval = PropertyString("src=", openTag);
+            codebaseval = PropertyString("codebase=", openTag);
+            titleval = PropertyString("title=", openTag);
+            standbyval = PropertyString("standby=", openTag);
+            classval = PropertyString("class=", openTag);
                                     
             // The first space ends the tag name. With no space, the tag is treated as having no
             // attributes at all.
-            int spos = OpenTag.IndexOf(" "); 
+            int spos = openTag.IndexOf(" "); 
             if (spos > 0)
             {
                 // Index 1 skips the '<'. The length spos takes in the space, and Trim then removes
                 // it.
-                SelectedTagName = OpenTag.Substring(1, spos).Trim();
+                SelectedTagName = openTag.Substring(1, spos).Trim();
                 tag.TagName = SelectedTagName;
-                string tx = OpenTag.Substring(spos + 1);
+                string attributeText = openTag.Substring(spos + 1);
                 // This strips the closing '>' and the '/' of a self-closing form, so a trailing
                 // "/>" does not turn into a bogus attribute.
-                tx = tx.Trim(new char[] { '>', '/'});
+                attributeText = attributeText.Trim(new char[] { '>', '/'});
 
                 // Each pre-read value is cut from the attribute text, so style="color: red"
                 // becomes style="". The split below then sees a single token, and the switch puts
                 // the full value back.
                 if (style != "")
                 {
-                    tx = tx.Replace(style, "");
+                    attributeText = attributeText.Replace(style, "");
                 }
                 if (alt != "")
                 {
-                    tx = tx.Replace(alt, "");
+                    attributeText = attributeText.Replace(alt, "");
                 }
                 if (srcval != "")
                 {
-                    tx = tx.Replace(srcval, "");
+                    attributeText = attributeText.Replace(srcval, "");
                 }
                 if (titleval != "")
                 {
-                    tx = tx.Replace(titleval, "");
+                    attributeText = attributeText.Replace(titleval, "");
                 }
                 if (codebaseval != "")
                 {
-                    tx = tx.Replace(codebaseval, "");
+                    attributeText = attributeText.Replace(codebaseval, "");
                 }
                 if (standbyval != "")
                 {
-                    tx = tx.Replace(standbyval, "");
+                    attributeText = attributeText.Replace(standbyval, "");
                 }
                 if (classval != "")
                 {
-                    tx = tx.Replace("class=\"" + classval + "\"", "class=\"\"").Replace("class='" + classval + "'", "class=''");
+                    attributeText = attributeText.Replace("class=\"" + classval + "\"", "class=\"\"").Replace("class='" + classval + "'", "class=''");
                 }
-                tx = tx.Trim();
-                string[] propErties = HtmlTagPropertyString(SelectedTagName);                
+                attributeText = attributeText.Trim();
+                string[] tagProperties = HtmlTagPropertyString(SelectedTagName);                
                
                 // Tokens are split on single spaces. Runs of spaces give empty tokens, and the
                 // check below skips them.
-                string[] Props = tx.Split(' ');
-                for (int i = 0; i < Props.Length; i++)
+                string[] tokens = attributeText.Split(' ');
+                for (int i = 0; i < tokens.Length; i++)
                 {
-                    if (Props[i].Trim() != "")
+                    if (tokens[i].Trim() != "")
                     {
-                        if (Props[i].Contains("="))
+                        if (tokens[i].Contains("="))
                         {
-                            bool blnfound = false;
-                            string[] PropVal = Props[i].Split(new char[] { '=' }, 2);
+                            bool found = false;
+                            string[] nameValue = tokens[i].Split(new char[] { '=' }, 2);
                             // The text after the first '=' is the value, with its surrounding
                             // quotes removed.
-                            string val = PropVal[1].Trim(new char[] { '\'', '"' });
+                            string val = nameValue[1].Trim(new char[] { '\'', '"' });
                             // A token is kept as a property only if its name appears in the list
                             // for this tag. Any other name is tried against the event list next,
                             // and names matching neither list are dropped.
-                            foreach (string prop in propErties)
+                            foreach (string prop in tagProperties)
                             {
-                                if (prop == PropVal[0])
+                                if (prop == nameValue[0])
                                 {
-                                    blnfound = true;
-                                    TagProperty pp = new TagProperty();
-                                    pp.Name = PropVal[0];
+                                    found = true;
+                                    TagProperty property = new TagProperty();
+                                    property.Name = nameValue[0];
                                     // For the seven attributes read earlier, the token holds an
                                     // empty value, so the stored full value replaces it.
                                     switch (prop)
                                     {
                                         case "title":
-                                            pp.Value = titleval;
+                                            property.Value = titleval;
                                             break;
                                         case "style":
-                                            pp.Value = style;
+                                            property.Value = style;
                                             break;
                                         case "alt":
-                                            pp.Value = alt;
+                                            property.Value = alt;
                                             break;
                                         case "src":
-                                            pp.Value = srcval;
+                                            property.Value = srcval;
                                             break;
                                         case "codebase":
-                                            pp.Value = codebaseval;
+                                            property.Value = codebaseval;
                                             break;
                                         case "standby":
-                                            pp.Value = standbyval;
+                                            property.Value = standbyval;
                                             break;
                                         case "class":
-                                            pp.Value = classval != "" ? classval : val;
+                                            property.Value = classval != "" ? classval : val;
                                             break;
                                         default:
-                                            pp.Value = val;
+                                            property.Value = val;
                                             break;
                                     }
                                     
-                                    tag.Property.Add(pp);
+                                    tag.Property.Add(property);
 
                                     break;
                                 }
                             }
-                            if (!blnfound)
+                            if (!found)
                             {
                                 // Only these mouse and keyboard handlers are kept. They go into
                                 // EventsAtts, not Property.
                                 string[] events = {"onclick", "ondblclick", "onkeydown", "onkeypress", "onkeyup", "onmouseover",
                                                "onmouseout", "onmousedown", "onmouseup"};
-                                foreach (string eve in events)
+                                foreach (string eventName in events)
                                 {
-                                    if (eve == PropVal[0])
+                                    if (eventName == nameValue[0])
                                     {
-                                        blnfound = true;
-                                        TagAttribute aa = new TagAttribute();
-                                        aa.Name = PropVal[0];
-                                        aa.Value = val;
-                                        tag.EventsAtts.Add(aa);
+                                        found = true;
+                                        TagAttribute eventAttribute = new TagAttribute();
+                                        eventAttribute.Name = nameValue[0];
+                                        eventAttribute.Value = val;
+                                        tag.EventsAtts.Add(eventAttribute);
                                     }
                                 }
                             }
@@ -201,10 +201,10 @@ namespace HtmlTagSet
                     }
                 }
             }
-            else //If tag has no proporties
+            else // The tag has no properties
             {
                 // A bare tag such as "<br>" or "<br/>" becomes "br".
-                tag.TagName = OpenTag.Trim(new char[] { '<', '>', '/' });
+                tag.TagName = openTag.Trim(new char[] { '<', '>', '/' });
             }
             // Inner text is read only for tags that are not in the self-closing list.
             tag.SelfClose = SelfCloseTag(tag.TagName);
@@ -266,33 +266,33 @@ namespace HtmlTagSet
 
         /// <summary>
         /// This returns the text between the quotes that follow proptxt, or "" if the attribute is
-        /// missing or unquoted. The check styleSt &gt; 0 depends on OpenTag starting with '&lt;',
+        /// missing or unquoted. The check propertyStart &gt; 0 depends on openTag starting with '&lt;',
         /// so an attribute is never at index 0.
         /// </summary>
-        private string PropertyString(string proptxt, string OpenTag)
+        private string PropertyString(string propertyName, string openTag)
         {
             string val = string.Empty;
             // This is a plain substring search, so "src=" also matches inside a longer name that
             // ends in "src=".
-            int styleSt = OpenTag.IndexOf(proptxt);
-            if (styleSt > 0)
+            int propertyStart = openTag.IndexOf(propertyName);
+            if (propertyStart > 0)
             {
-                // SVStart skips the name and the opening quote. For ' style="a"' with styleSt 1,
-                // SVStart is 1 + 6 + 1 = 8, which points at 'a'.
-                int SVStart = styleSt + proptxt.Length + 1;
+                // valueStart skips the name and the opening quote. For ' style="a"' with
+                // propertyStart 1, valueStart is 1 + 6 + 1 = 8, which points at 'a'.
+                int valueStart = propertyStart + propertyName.Length + 1;
                 try{
-                        if (OpenTag.Substring(SVStart-1, 1) == "'")
+                        if (openTag.Substring(valueStart-1, 1) == "'")
                         {
-                            int SevEnd = OpenTag.IndexOf("'", SVStart);
-                            int SLength = SevEnd - SVStart;
-                            val = OpenTag.Substring(SVStart, SLength);
+                            int valueEnd = openTag.IndexOf("'", valueStart);
+                            int valueLength = valueEnd - valueStart;
+                            val = openTag.Substring(valueStart, valueLength);
 
                         }
-                        else if (OpenTag.Substring(SVStart-1, 1) == "\"")
+                        else if (openTag.Substring(valueStart-1, 1) == "\"")
                         {
-                            int SevEnd = OpenTag.IndexOf("\"", SVStart);
-                            int SLength = SevEnd - SVStart;
-                            val = OpenTag.Substring(SVStart, SLength);
+                            int valueEnd = openTag.IndexOf("\"", valueStart);
+                            int valueLength = valueEnd - valueStart;
+                            val = openTag.Substring(valueStart, valueLength);
 
                         }
                     }
@@ -305,64 +305,64 @@ namespace HtmlTagSet
             return val;
         }
 
-        public HTMLTag ReadTagPropertyString(string _seltex)
+        public HTMLTag ReadTagPropertyString(string tagString)
         {
             HTMLTag tag = new HTMLTag();
             tag.Property = new List<TagProperty>();
             string style = "";
-            int epos = _seltex.IndexOf(">") + 1;
-            string OpenTag = _seltex.Substring(1, epos - 1);
-            int styleSt = OpenTag.IndexOf("style='");
+            int epos = tagString.IndexOf(">") + 1;
+            string openTag = tagString.Substring(1, epos - 1);
+            int styleSt = openTag.IndexOf("style='");
             if (styleSt > -1)
             {
-                style = OpenTag.Substring(styleSt + 7, OpenTag.IndexOf("'", styleSt + 7) - (styleSt + 7));
+                style = openTag.Substring(styleSt + 7, openTag.IndexOf("'", styleSt + 7) - (styleSt + 7));
             }
             else
             {
-                styleSt = OpenTag.IndexOf("style=\"");
+                styleSt = openTag.IndexOf("style=\"");
                 if (styleSt > -1)
                 {
-                    style = OpenTag.Substring(styleSt + 7, OpenTag.IndexOf("\"", styleSt + 7) - (styleSt + 7));
+                    style = openTag.Substring(styleSt + 7, openTag.IndexOf("\"", styleSt + 7) - (styleSt + 7));
                 }
             }
-            int spos = OpenTag.IndexOf(" "); 
+            int spos = openTag.IndexOf(" "); 
             if (spos > 0)
             {
-                tag.TagName = OpenTag.Substring(0, spos).Trim( new char[] { ' '});
-                string tx = OpenTag.Substring(spos + 1);
-                tx = tx.Replace(">", "");
+                tag.TagName = openTag.Substring(0, spos).Trim( new char[] { ' '});
+                string attributeText = openTag.Substring(spos + 1);
+                attributeText = attributeText.Replace(">", "");
                 if (style != "")
                 {
-                    tx = tx.Replace(style, "");
+                    attributeText = attributeText.Replace(style, "");
                 }
 
-                tx = tx.Trim(new char[] { ' ' });
-                string[] Props = tx.Split(' ');
-                for (int i = 0; i < Props.Length; i++)
+                attributeText = attributeText.Trim(new char[] { ' ' });
+                string[] tokens = attributeText.Split(' ');
+                for (int i = 0; i < tokens.Length; i++)
                 {
-                    string[] PropVal = Props[i].Split(new char[] { '=' }, 2);
-                    if (PropVal.Length < 2)
+                    string[] nameValue = tokens[i].Split(new char[] { '=' }, 2);
+                    if (nameValue.Length < 2)
                     {
                         continue;
                     }
-                    string val = PropVal[1].Replace("'", "");
+                    string val = nameValue[1].Replace("'", "");
                     val = val.Replace("\"", "");
-                    TagProperty pp = new TagProperty();
-                    pp.Name = PropVal[0];
-                    if (PropVal[0] == "style")
+                    TagProperty property = new TagProperty();
+                    property.Name = nameValue[0];
+                    if (nameValue[0] == "style")
                     {
-                        pp.Value = style;
+                        property.Value = style;
                     }
                     else
                     {
-                        pp.Value = val;
+                        property.Value = val;
                     }
-                    tag.Property.Add(pp);
+                    tag.Property.Add(property);
                 }
             }
-            else //If tag has no proporties
+            else // The tag has no properties
             {
-                tag.TagName = OpenTag.Trim(new char[] { '<', '>', '/' });
+                tag.TagName = openTag.Trim(new char[] { '<', '>', '/' });
             }
             tag.SelfClose = SelfCloseTag(tag.TagName);
             return tag;
@@ -373,17 +373,17 @@ namespace HtmlTagSet
         /// </summary>
         public bool SelfCloseTag(string tagname)
         {
-            bool blnsclose = false;
-            string[] SelTags = { "img", "br", "hr", "input", "param", "link", "meta" };
-            foreach(string selftag in SelTags)
+            bool selfClose = false;
+            string[] selfClosingTags = { "img", "br", "hr", "input", "param", "link", "meta" };
+            foreach(string selftag in selfClosingTags)
             {
                 if (tagname.ToLower() == selftag)
                 {
-                    blnsclose = true;
+                    selfClose = true;
                     break;
                 }
             }
-            return blnsclose;
+            return selfClose;
         }
         /// <summary>
         /// This updates the first entry with a matching name, or appends a new one if none matches.
@@ -391,22 +391,22 @@ namespace HtmlTagSet
         /// </summary>
         public List<TagAttribute> SetAttribute(List<TagAttribute> attr, string aname, string avalue)
         { 
-            bool blnfound = false;
+            bool found = false;
             for(int i=0; i<attr.Count; i++)
             {
                 if (attr[i].Name == aname)
                 {
                     attr[i].Value = avalue;
-                    blnfound = true;
+                    found = true;
                     break;
                 }
             }
-            if (!blnfound)
+            if (!found)
             {
-                TagAttribute tgp = new TagAttribute();
-                tgp.Name = aname;
-                tgp.Value = avalue;
-                attr.Add(tgp);
+                TagAttribute newAttribute = new TagAttribute();
+                newAttribute.Name = aname;
+                newAttribute.Value = avalue;
+                attr.Add(newAttribute);
             }
             return attr;
         }
@@ -416,22 +416,22 @@ namespace HtmlTagSet
         /// </summary>
         public List<TagProperty> SetTagProperty(List<TagProperty> stp, string pname, string nvalue)
         { 
-            bool blnfound = false;
+            bool found = false;
             for(int i=0; i<stp.Count; i++)
             {
                 if (stp[i].Name == pname)
                 {
                     stp[i].Value = nvalue;
-                    blnfound = true;
+                    found = true;
                     break;
                 }
             }
-            if (!blnfound)
+            if (!found)
             {
-                TagProperty tgp = new TagProperty();
-                tgp.Name = pname;
-                tgp.Value = nvalue;
-                stp.Add(tgp);
+                TagProperty newProperty = new TagProperty();
+                newProperty.Name = pname;
+                newProperty.Value = nvalue;
+                stp.Add(newProperty);
             }
             return stp;
         }
@@ -473,16 +473,16 @@ namespace HtmlTagSet
         /// This returns null if the head has no style element. It returns an empty list if the text
         /// is not wrapped in &lt;head&gt;…&lt;/head&gt;.
         /// </summary>
-        public List<StyleBlock> GetStyleTag(string HeadTag)
+        public List<StyleBlock> GetStyleTag(string headTag)
         {
-            List<StyleBlock> SteCssBlocks = new List<StyleBlock>();
+            List<StyleBlock> cssBlocks = new List<StyleBlock>();
             
-            HeadTag= HeadTag.Trim(new char[] { ' ', '\n', '\r', '\t'});
+            headTag= headTag.Trim(new char[] { ' ', '\n', '\r', '\t'});
             // XmlReader needs well-formed markup, so HTML-only forms such as an unclosed tag will
             // make the reader throw.
-            if(HeadTag.StartsWith("<head>") && HeadTag.EndsWith("</head>") )
+            if(headTag.StartsWith("<head>") && headTag.EndsWith("</head>") )
             {
-              XmlReader reader = XmlReader.Create(new System.IO.StringReader(HeadTag));
+              XmlReader reader = XmlReader.Create(new System.IO.StringReader(headTag));
               reader.ReadToFollowing("style"); 
                 // After a failed ReadToFollowing the reader is at end of file, where Name is "".
                 if (reader.Name == "")
@@ -493,17 +493,17 @@ namespace HtmlTagSet
                 while (reader.Name == "style")
                 {
 
-                    StyleBlock CssTag = new StyleBlock();
-                    CssTag.type = reader.GetAttribute("type");
+                    StyleBlock cssBlock = new StyleBlock();
+                    cssBlock.type = reader.GetAttribute("type");
                     // ReadInnerXml moves the reader past the end tag. This is why the next
                     // ReadToFollowing can find the following sibling style element.
-                    CssTag.StyleNames = GetStyleNames(reader.ReadInnerXml());
+                    cssBlock.StyleNames = GetStyleNames(reader.ReadInnerXml());
 
-                    SteCssBlocks.Add(CssTag);
-                    reader.ReadToFollowing("style"); // set cusor to the next style tag
+                    cssBlocks.Add(cssBlock);
+                    reader.ReadToFollowing("style"); // set cursor to the next style tag
                 }
             }
-            return SteCssBlocks;
+            return cssBlocks;
         }
 
         /// <summary>
@@ -511,45 +511,45 @@ namespace HtmlTagSet
         /// skipped because its name is empty. Text with no '}', or with '}' at index 0, gives an
         /// empty list.
         /// </summary>
-        public List<CssStyleName> GetStyleNames(string styltxt)
+        public List<CssStyleName> GetStyleNames(string styleText)
         {
-            List<CssStyleName> stylNameList = new List<CssStyleName>();
-            if (styltxt.IndexOf("}") > 0)
+            List<CssStyleName> styleNames = new List<CssStyleName>();
+            if (styleText.IndexOf("}") > 0)
             {
-                string[] Stylen = styltxt.Split('}');
-                foreach (string sn in Stylen)
+                string[] rules = styleText.Split('}');
+                foreach (string rule in rules)
                 {
-                    string[] tdtl = sn.Split('{');
+                    string[] selectorAndBody = rule.Split('{');
                     // For "p { color: red; }", the name is "p" and the one property is color=red.
                     // Tabs are removed anywhere in the selector.
-                    string stynam = tdtl[0].Trim(new char[]{' ', '\n', '\r'});
-                    stynam = stynam.Replace("\t", "");
+                    string styleName = selectorAndBody[0].Trim(new char[]{' ', '\n', '\r'});
+                    styleName = styleName.Replace("\t", "");
 
-                    if (stynam.Length > 0)
+                    if (styleName.Length > 0)
                     {
-                        CssStyleName csnam = new CssStyleName();
-                        csnam.Name = stynam;
-                        csnam.StyleProperty = new List<TagAttribute>();
+                        CssStyleName cssName = new CssStyleName();
+                        cssName.Name = styleName;
+                        cssName.StyleProperty = new List<TagAttribute>();
 
                         // Declarations without a ':', such as the empty piece after the final ';',
                         // are ignored.
-                        string[] prop = tdtl[1].Split(';');
-                        foreach (string st in prop)
+                        string[] declarations = selectorAndBody[1].Split(';');
+                        foreach (string declaration in declarations)
                         {
-                            int spt = st.IndexOf(":");
-                            if (spt > -1)
+                            int colon = declaration.IndexOf(":");
+                            if (colon > -1)
                             {
                                 TagAttribute attr = new TagAttribute();
-                                attr.Name = st.Substring(0, spt).Trim();
-                                attr.Value = st.Substring(spt + 1).Trim();
-                                csnam.StyleProperty.Add(attr);
+                                attr.Name = declaration.Substring(0, colon).Trim();
+                                attr.Value = declaration.Substring(colon + 1).Trim();
+                                cssName.StyleProperty.Add(attr);
                             }
                         }
-                        stylNameList.Add(csnam);
+                        styleNames.Add(cssName);
                     }
                 }
             }
-            return stylNameList;
+            return styleNames;
         }
         /// <summary>
         /// This reads only the first style element. If the input is not a complete
@@ -576,7 +576,7 @@ namespace HtmlTagSet
         /// The block is written with fixed indentation of four, eight and twelve spaces. Every
         /// declaration ends with ';'.
         /// </summary>
-        public string BuildtStyleTag(StyleBlock style)
+        public string BuildStyleTag(StyleBlock style)
         {
             string txt = "    <style type=\""+style.type+"\">\n";
 
@@ -593,26 +593,26 @@ namespace HtmlTagSet
             return txt;
         }
 
-        public List<TagAttribute> getStyleAttribute(string styltxt)
+        public List<TagAttribute> getStyleAttribute(string styleText)
         {
-            List<TagAttribute> StyleAttrList = new List<TagAttribute>();
+            List<TagAttribute> styleAttributes = new List<TagAttribute>();
           
             // Outer ';' characters and whitespace are trimmed first, so "color: red;" gives a
             // single pair. Any piece without ':' is dropped.
-            styltxt = styltxt.Trim(new char[] { ' ', '\n', '\r', ';', '\t'});
-            string[] tdtl = styltxt.Split(';');
-            foreach (string sn in tdtl)
+            styleText = styleText.Trim(new char[] { ' ', '\n', '\r', ';', '\t'});
+            string[] declarations = styleText.Split(';');
+            foreach (string declaration in declarations)
             {
-                int spt = sn.IndexOf(":");
-                if (spt > -1)
+                int colon = declaration.IndexOf(":");
+                if (colon > -1)
                 {
                     TagAttribute attr = new TagAttribute();                    
-                    attr.Name = sn.Substring(0, spt).Trim();
-                    attr.Value = sn.Substring(spt + 1).Trim();
-                    StyleAttrList.Add(attr);                        
+                    attr.Name = declaration.Substring(0, colon).Trim();
+                    attr.Value = declaration.Substring(colon + 1).Trim();
+                    styleAttributes.Add(attr);                        
                 }
             }
-            return StyleAttrList;
+            return styleAttributes;
         }
 
     }

@@ -738,7 +738,7 @@ Partial Public Class mailallclients
             ' The block built from css replaces whatever GetSelectedTag leaves selected at the
             ' "<style" position.
             GetSelectedTag()
-            MailBody.SelectedText = tgcon.BuildtStyleTag(css)
+            MailBody.SelectedText = tgcon.BuildStyleTag(css)
         Else
             'ad style tag 
             ix = MailBody.Text.IndexOf("</head>")
@@ -747,7 +747,7 @@ Partial Public Class mailallclients
         If ix > -1 Then
                 MailBody.SelectionStart = ix
                 MailBody.SelectionLength = 0
-            MailBody.SelectedText = tgcon.BuildtStyleTag(css) & vbCrLf
+            MailBody.SelectedText = tgcon.BuildStyleTag(css) & vbCrLf
         End If
         End If
         SetStyleTag()

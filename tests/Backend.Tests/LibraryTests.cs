@@ -101,7 +101,7 @@ namespace Backend.Tests
             Assert.Equal(new[] { ".title", "p" }, block.StyleNames.Select(s => s.Name));
             Assert.Equal(new[] { "color=red", "font-weight=bold" }, block.StyleNames[0].StyleProperty.Select(a => a.Name + "=" + a.Value));
 
-            string built = tc.BuildtStyleTag(block);
+            string built = tc.BuildStyleTag(block);
             Assert.Equal("    <style type=\"text/css\">\n        .title {\n            color: red;\n            font-weight: bold;\n        }\n        p {\n            margin: 0;\n        }\n    </style>", built);
             Assert.Equal(new[] { ".title", "p" }, tc.HtmlStyleTag(built.Trim()).StyleNames.Select(s => s.Name));
 
