@@ -25,9 +25,9 @@ namespace iVesCmpgnMngr
         /// Events are loaded by column position. A non-numeric server, list source or priority, or
         /// a non-boolean IsHTML, throws out of the constructor.
         /// </summary>
-        public Campaign(string CmpgnName)
+        public Campaign(string campaignName)
         {
-            DataTable dt = CampaignMethod.getCampaignEvents(CmpgnName);
+            DataTable dt = CampaignMethod.getCampaignEvents(campaignName);
             Events = new List<CampaignEvent>();
             foreach (DataRow dr in dt.Rows)
             {
@@ -86,31 +86,31 @@ namespace iVesCmpgnMngr
         /// <summary>
         /// When the event is not found, every field except CampaignName keeps its default.
         /// </summary>
-        public CampaignEvent(string cmpname , string evnt)
+        public CampaignEvent(string campaignName , string eventName)
         {
-             DataTable dt = CampaignMethod.getCampaignEvents(cmpname);
+             DataTable dt = CampaignMethod.getCampaignEvents(campaignName);
              CampaignName = dt.TableName;
-             DataRow drEvnt = dt.Rows.Find(evnt);
-             if (drEvnt != null)
+             DataRow eventRow = dt.Rows.Find(eventName);
+             if (eventRow != null)
              {
-                 EventName = drEvnt[0].ToString();
-                 EmailFile = drEvnt[1].ToString();
-                 MailList = drEvnt[2].ToString();
-                 LaunchDate = drEvnt[3].ToString();
-                 LaunchTime = drEvnt[4].ToString();
-                 Status = drEvnt[5].ToString();
-                 mode = drEvnt[6].ToString();
-                 MailServer = iVesSettings.getMailServer(int.Parse(drEvnt[7].ToString()));
-                 SenderName = drEvnt[8].ToString();
-                 Subject = drEvnt[9].ToString();
-                 MailID = drEvnt[10].ToString();
+                 EventName = eventRow[0].ToString();
+                 EmailFile = eventRow[1].ToString();
+                 MailList = eventRow[2].ToString();
+                 LaunchDate = eventRow[3].ToString();
+                 LaunchTime = eventRow[4].ToString();
+                 Status = eventRow[5].ToString();
+                 mode = eventRow[6].ToString();
+                 MailServer = iVesSettings.getMailServer(int.Parse(eventRow[7].ToString()));
+                 SenderName = eventRow[8].ToString();
+                 Subject = eventRow[9].ToString();
+                 MailID = eventRow[10].ToString();
                  // TryParse leaves 0 or false when the stored text does not parse, instead of
                  // throwing.
-                 int.TryParse(drEvnt[11].ToString(), out ListSource);
-                 int.TryParse(drEvnt[12].ToString(), out Priority);
-                 bool.TryParse(drEvnt[13].ToString(), out IsHTML);
-                 Attachlist = drEvnt[14].ToString().Split(',');
-                 McWebHost = drEvnt[15].ToString();
+                 int.TryParse(eventRow[11].ToString(), out ListSource);
+                 int.TryParse(eventRow[12].ToString(), out Priority);
+                 bool.TryParse(eventRow[13].ToString(), out IsHTML);
+                 Attachlist = eventRow[14].ToString().Split(',');
+                 McWebHost = eventRow[15].ToString();
                 }
           }
     }
@@ -121,10 +121,10 @@ namespace iVesCmpgnMngr
     /// </summary>
     public class CampaignMethod
     {
-        public static DataTable getCampaignEvents(string CmpnName)
+        public static DataTable getCampaignEvents(string campaignName)
         {
-            DataTable cEvents = new DataTable();
-            cEvents.TableName = CmpnName;
+            DataTable events = new DataTable();
+            events.TableName = campaignName;
             string[] cols = { "Event", 
                               "EmailFile", 
                               "MailList", 
@@ -141,28 +141,26 @@ namespace iVesCmpgnMngr
                               "IsHTML",
                               "Attachments",
                               "McHost"};
-            foreach (string colm in cols)
+            foreach (string column in cols)
             {
-                cEvents.Columns.Add(colm);
+                events.Columns.Add(column);
             }
-            // Only column 0 is filled, so Event is the key. Rows.Find searches by event name, and
+            // Event is the key. Rows.Find searches by event name, and
             // a second row with the same name makes Rows.Add throw a ConstraintException.
-            DataColumn[] keyCols = new DataColumn[15];
-            keyCols[0] = cEvents.Columns[0];
-            cEvents.PrimaryKey = keyCols;
+            events.PrimaryKey = new DataColumn[] { events.Columns[0] };
 
-            string Mfile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\" + CmpnName + ".mcc";
+            string campaignFile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\" + campaignName + ".mcc";
             // A campaign without a file yet gives an empty table. An unreadable file, a malformed
             // line or a duplicate event name throws, so that no caller rewrites the file from a
             // partial table.
             try
             {
-                using (StreamReader rdr = new StreamReader(Mfile))
+                using (StreamReader reader = new StreamReader(campaignFile))
                 {
-                    while (rdr.Peek() >= 0)
+                    while (reader.Peek() >= 0)
                     {
-                        string[] data = rdr.ReadLine().Split('~');
-                        DataRow newRow = cEvents.NewRow();
+                        string[] data = reader.ReadLine().Split('~');
+                        DataRow newRow = events.NewRow();
                         newRow.BeginEdit();
                         // Every line ends with '~', so Split yields one empty trailing part. The 16
                         // values plus the trailer give 17 parts, and the last one is skipped.
@@ -171,10 +169,10 @@ namespace iVesCmpgnMngr
                             newRow[i] = data[i];
                         }
                         newRow.EndEdit();
-                        cEvents.Rows.Add(newRow);
+                        events.Rows.Add(newRow);
                     }
                 }
-                cEvents.AcceptChanges();
+                events.AcceptChanges();
             }
             catch (FileNotFoundException)
             {
@@ -182,7 +180,7 @@ namespace iVesCmpgnMngr
             catch (DirectoryNotFoundException)
             {
             }
-            return cEvents;
+            return events;
         }
 
         /// <summary>
@@ -190,35 +188,35 @@ namespace iVesCmpgnMngr
         /// event name already in the campaign throws out of this method, and MailServer and
         /// Attachlist must not be null.
         /// </summary>
-        public static string AddNewEvent(CampaignEvent cmpe)
+        public static string AddNewEvent(CampaignEvent campaignEvent)
         {
-            DataTable dt = getCampaignEvents(cmpe.CampaignName);
+            DataTable dt = getCampaignEvents(campaignEvent.CampaignName);
             DataRow dr = dt.NewRow();
             dr.BeginEdit();
-            dr[0] = cmpe.EventName;
-            dr[1] = cmpe.EmailFile;
-            dr[2] = cmpe.MailList;
-            dr[3] = cmpe.LaunchDate;
-            dr[4] = cmpe.LaunchTime;
-            dr[5] = cmpe.Status;
-            dr[6] = cmpe.mode;
-            dr[7] = cmpe.MailServer.ID;
-            dr[8] = cmpe.SenderName;
-            dr[9] = cmpe.Subject;
-            dr[10] = cmpe.MailID;
-            dr[11] = cmpe.ListSource;
-            dr[12] = cmpe.Priority;
-            dr[13] = cmpe.IsHTML;
-            string attchm = string.Empty;
-            foreach (string attch in cmpe.Attachlist)
+            dr[0] = campaignEvent.EventName;
+            dr[1] = campaignEvent.EmailFile;
+            dr[2] = campaignEvent.MailList;
+            dr[3] = campaignEvent.LaunchDate;
+            dr[4] = campaignEvent.LaunchTime;
+            dr[5] = campaignEvent.Status;
+            dr[6] = campaignEvent.mode;
+            dr[7] = campaignEvent.MailServer.ID;
+            dr[8] = campaignEvent.SenderName;
+            dr[9] = campaignEvent.Subject;
+            dr[10] = campaignEvent.MailID;
+            dr[11] = campaignEvent.ListSource;
+            dr[12] = campaignEvent.Priority;
+            dr[13] = campaignEvent.IsHTML;
+            string attachments = string.Empty;
+            foreach (string attachment in campaignEvent.Attachlist)
             {
-                attchm += attch + ",";
+                attachments += attachment + ",";
             }
             // Attachments are joined with commas, so {"a.pdf","b.doc"} gives "a.pdf,b.doc" and
             // names must not contain ','. Trim also drops the commas left by empty first or last
             // entries.
-            dr[14] = attchm.Trim(',');
-            dr[15] = cmpe.McWebHost;
+            dr[14] = attachments.Trim(',');
+            dr[15] = campaignEvent.McWebHost;
             dr.EndEdit();
             dt.Rows.Add(dr);
             dt.AcceptChanges();
@@ -229,34 +227,34 @@ namespace iVesCmpgnMngr
         /// Rows are matched on EventName, so this method cannot rename an event; RenameEvent does
         /// that. When the event is absent it returns "not found" without writing.
         /// </summary>
-        public static string UpdateEvent(CampaignEvent cmpe)
+        public static string UpdateEvent(CampaignEvent campaignEvent)
         {
-            DataTable dt = getCampaignEvents(cmpe.CampaignName);
-            DataRow dr = dt.Rows.Find(cmpe.EventName);
+            DataTable dt = getCampaignEvents(campaignEvent.CampaignName);
+            DataRow dr = dt.Rows.Find(campaignEvent.EventName);
             if (dr != null)
             {
                 dr.BeginEdit();
-                dr[0] = cmpe.EventName;
-                dr[1] = cmpe.EmailFile;
-                dr[2] = cmpe.MailList;
-                dr[3] = cmpe.LaunchDate;
-                dr[4] = cmpe.LaunchTime;
-                dr[5] = cmpe.Status;
-                dr[6] = cmpe.mode;
-                dr[7] = cmpe.MailServer.ID;
-                dr[8] = cmpe.SenderName;
-                dr[9] = cmpe.Subject;
-                dr[10] = cmpe.MailID;
-                dr[11] = cmpe.ListSource;
-                dr[12] = cmpe.Priority;
-                dr[13] = cmpe.IsHTML;
-                string attchm = string.Empty;
-                foreach (string attch in cmpe.Attachlist)
+                dr[0] = campaignEvent.EventName;
+                dr[1] = campaignEvent.EmailFile;
+                dr[2] = campaignEvent.MailList;
+                dr[3] = campaignEvent.LaunchDate;
+                dr[4] = campaignEvent.LaunchTime;
+                dr[5] = campaignEvent.Status;
+                dr[6] = campaignEvent.mode;
+                dr[7] = campaignEvent.MailServer.ID;
+                dr[8] = campaignEvent.SenderName;
+                dr[9] = campaignEvent.Subject;
+                dr[10] = campaignEvent.MailID;
+                dr[11] = campaignEvent.ListSource;
+                dr[12] = campaignEvent.Priority;
+                dr[13] = campaignEvent.IsHTML;
+                string attachments = string.Empty;
+                foreach (string attachment in campaignEvent.Attachlist)
                 {
-                    attchm += attch + ",";
+                    attachments += attachment + ",";
                 }
-                dr[14] = attchm.Trim(',');
-                dr[15] = cmpe.McWebHost;
+                dr[14] = attachments.Trim(',');
+                dr[15] = campaignEvent.McWebHost;
                 dr.EndEdit();
                 dt.AcceptChanges();
                 return UpdateEvents(dt);
@@ -267,10 +265,10 @@ namespace iVesCmpgnMngr
         /// <summary>
         /// The event name comes first, then the campaign.
         /// </summary>
-        public static string DeleteEvent(string cmpe,string cmpgn)
+        public static string DeleteEvent(string eventName,string campaignName)
         {
-            DataTable dt = getCampaignEvents(cmpgn);
-            DataRow dr = dt.Rows.Find(cmpe);
+            DataTable dt = getCampaignEvents(campaignName);
+            DataRow dr = dt.Rows.Find(eventName);
             if (dr != null)
             {
                 dt.Rows.Remove(dr);
@@ -284,28 +282,28 @@ namespace iVesCmpgnMngr
         /// FileMode.Create truncates, so the file is replaced with exactly the rows in the table,
         /// and the table name chooses the file. Returns "ok" or the exception message.
         /// </summary>
-        public static string UpdateEvents(DataTable EventDT)
+        public static string UpdateEvents(DataTable eventTable)
         {
             string dir = Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
             if (!Directory.Exists(dir))
             {
                 Directory.CreateDirectory(dir);
             }
-            string Mccfile = dir + "\\" + EventDT.TableName + ".mcc";
+            string campaignFile = dir + "\\" + eventTable.TableName + ".mcc";
             try
             {
-                FileStream fs = new FileStream(Mccfile, FileMode.Create, FileAccess.Write);
-                StreamWriter Wrtr = new StreamWriter(fs);
-                foreach (DataRow row in EventDT.Rows)
+                FileStream fs = new FileStream(campaignFile, FileMode.Create, FileAccess.Write);
+                StreamWriter writer = new StreamWriter(fs);
+                foreach (DataRow row in eventTable.Rows)
                 {
                     string line = "";
-                    for (int i = 0; i < EventDT.Columns.Count; i++)
+                    for (int i = 0; i < eventTable.Columns.Count; i++)
                     {
                         line = line + row[i].ToString() + "~";
                     }
-                    Wrtr.WriteLine(line);
+                    writer.WriteLine(line);
                 }
-                Wrtr.Close();
+                writer.Close();
                 return "ok";
             }
             catch (Exception ex)
@@ -318,14 +316,14 @@ namespace iVesCmpgnMngr
         /// The new name must not belong to another event in the same campaign, or the unique key
         /// rejects the edit with an exception. Nothing is written when the old name is not found.
         /// </summary>
-        public static void RenameEvent(string campaign , string evntname, string newname)
+        public static void RenameEvent(string campaign , string eventName, string newName)
         {
             DataTable dt = getCampaignEvents(campaign);
-            DataRow dr = dt.Rows.Find(evntname);
+            DataRow dr = dt.Rows.Find(eventName);
             if (dr != null)
             {
                 dr.BeginEdit();
-                dr[0] = newname;
+                dr[0] = newName;
                 dr.EndEdit();
                 dt.AcceptChanges();
                 UpdateEvents(dt);
@@ -339,46 +337,46 @@ namespace iVesCmpgnMngr
         /// </summary>
         public static List<Campaign> Campaigns()
         {
-            List<Campaign> events = new List<Campaign>();
-            string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
-            if (Directory.Exists(lcn))
+            List<Campaign> campaigns = new List<Campaign>();
+            string folder = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
+            if (Directory.Exists(folder))
             {
                 // EventsLog.txt shares this folder but does not match the *.mcc filter.
-                string[] mccs = Directory.GetFiles(lcn, "*.mcc", SearchOption.TopDirectoryOnly);
-                foreach (string mcc in mccs)
+                string[] campaignFiles = Directory.GetFiles(folder, "*.mcc", SearchOption.TopDirectoryOnly);
+                foreach (string campaignFile in campaignFiles)
                 {
-                    Campaign eventlist = new Campaign();
-                    eventlist.CampaignName = Path.GetFileNameWithoutExtension(mcc);
-                    eventlist.Events = new List<CampaignEvent>();
-                    StreamReader strd = new StreamReader(mcc);
-                    while (strd.Peek() >= 0)
+                    Campaign campaign = new Campaign();
+                    campaign.CampaignName = Path.GetFileNameWithoutExtension(campaignFile);
+                    campaign.Events = new List<CampaignEvent>();
+                    StreamReader reader = new StreamReader(campaignFile);
+                    while (reader.Peek() >= 0)
                     {
-                        string[] evnt = strd.ReadLine().Split('~');
-                        CampaignEvent evnlst = new CampaignEvent();
-                        evnlst.CampaignName = eventlist.CampaignName;
-                        evnlst.EventName = evnt[0];
-                        evnlst.EmailFile = evnt[1];
-                        evnlst.MailList = evnt[2];
-                        evnlst.LaunchDate = evnt[3];
-                        evnlst.LaunchTime = evnt[4];
-                        evnlst.Status = evnt[5];
-                        evnlst.mode = evnt[6];
-                        evnlst.MailServer = iVesSettings.getMailServer(int.Parse(evnt[7].ToString()));
-                        evnlst.SenderName = evnt[8];
-                        evnlst.Subject = evnt[9];
-                        evnlst.MailID = evnt[10];
-                        evnlst.ListSource = int.Parse(evnt[11]);
-                        evnlst.Priority = int.Parse(evnt[12]);
-                        evnlst.IsHTML = bool.Parse(evnt[13]);
-                        evnlst.Attachlist = evnt[14].Split(',');
-                        evnlst.McWebHost = evnt[15];
-                        eventlist.Events.Add(evnlst);
+                        string[] fields = reader.ReadLine().Split('~');
+                        CampaignEvent campaignEvent = new CampaignEvent();
+                        campaignEvent.CampaignName = campaign.CampaignName;
+                        campaignEvent.EventName = fields[0];
+                        campaignEvent.EmailFile = fields[1];
+                        campaignEvent.MailList = fields[2];
+                        campaignEvent.LaunchDate = fields[3];
+                        campaignEvent.LaunchTime = fields[4];
+                        campaignEvent.Status = fields[5];
+                        campaignEvent.mode = fields[6];
+                        campaignEvent.MailServer = iVesSettings.getMailServer(int.Parse(fields[7]));
+                        campaignEvent.SenderName = fields[8];
+                        campaignEvent.Subject = fields[9];
+                        campaignEvent.MailID = fields[10];
+                        campaignEvent.ListSource = int.Parse(fields[11]);
+                        campaignEvent.Priority = int.Parse(fields[12]);
+                        campaignEvent.IsHTML = bool.Parse(fields[13]);
+                        campaignEvent.Attachlist = fields[14].Split(',');
+                        campaignEvent.McWebHost = fields[15];
+                        campaign.Events.Add(campaignEvent);
                     }
-                    events.Add(eventlist);
-                    strd.Close();
+                    campaigns.Add(campaign);
+                    reader.Close();
                 }
             }
-            return events;
+            return campaigns;
         }
 
         /// <summary>
@@ -387,8 +385,8 @@ namespace iVesCmpgnMngr
         /// </summary>
         public static DataTable ReadEventLog()
         {
-            DataTable dtlog = new DataTable();
-            dtlog.TableName = "EventLog";
+            DataTable eventLog = new DataTable();
+            eventLog.TableName = "EventLog";
             string[] cols = { "Campaign", 
                               "Events", 
                               "Time", 
@@ -396,43 +394,43 @@ namespace iVesCmpgnMngr
                               "Count", 
                               "Mode",
                               "Send Ratio"};
-            foreach (string colm in cols)
+            foreach (string column in cols)
             {
-                dtlog.Columns.Add(colm);
+                eventLog.Columns.Add(column);
             }
-            string Mfile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\EventsLog.txt";
+            string logFile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\EventsLog.txt";
             try
             {
-                StreamReader rdr = new StreamReader(Mfile);
-                while (rdr.Peek() >= 0)
+                StreamReader reader = new StreamReader(logFile);
+                while (reader.Peek() >= 0)
                 {
-                    string[] data = rdr.ReadLine().Split('~');
-                    DataRow newRow = dtlog.NewRow();
+                    string[] data = reader.ReadLine().Split('~');
+                    DataRow newRow = eventLog.NewRow();
                     newRow.BeginEdit();
                     for (int i = 0; i < data.Length; i++)
                     {
                         newRow[i] = data[i];
                     }
                     newRow.EndEdit();
-                    dtlog.Rows.Add(newRow);
+                    eventLog.Rows.Add(newRow);
                 }
-                rdr.Close();
-                dtlog.GetChanges();
+                reader.Close();
+                eventLog.GetChanges();
             }
             catch (Exception)
             {
             }
-            return dtlog;
+            return eventLog;
         }
 
         public static string DeleteEventLog()
         {
-             string Mfile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\EventsLog.txt";
+             string logFile = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns\\EventsLog.txt";
              try
              {
-                 if (File.Exists(Mfile))
+                 if (File.Exists(logFile))
                  {
-                     File.Delete(Mfile);
+                     File.Delete(logFile);
                  }
              }
              catch (Exception ex)
@@ -450,18 +448,18 @@ namespace iVesCmpgnMngr
         {
             if (txt.Length > 0)
             {
-                string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
-                if (!Directory.Exists(lcn))
+                string folder = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer\\Campaigns";
+                if (!Directory.Exists(folder))
                 {
-                    Directory.CreateDirectory(lcn);
+                    Directory.CreateDirectory(folder);
                 }
-                string file = lcn + "\\EventsLog.txt";
+                string file = folder + "\\EventsLog.txt";
                 try
                 {
                     FileStream fs = new FileStream(file, FileMode.Append, FileAccess.Write);
-                    StreamWriter Wrtr = new StreamWriter(fs);
-                    Wrtr.WriteLine(txt);
-                    Wrtr.Close();
+                    StreamWriter writer = new StreamWriter(fs);
+                    writer.WriteLine(txt);
+                    writer.Close();
                     return "ok";
                 }
                 catch (Exception ex)
@@ -481,19 +479,19 @@ namespace iVesCmpgnMngr
         /// </summary>
         public static void CampaignUpdate(string username,string mailID,string subject,int count)
         {
-            string lcn = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer";
-            if (!Directory.Exists(lcn))
+            string folder = System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) + "\\CaldarelMailer";
+            if (!Directory.Exists(folder))
             {
-                Directory.CreateDirectory(lcn);
+                Directory.CreateDirectory(folder);
             }
             try
             {
-                string file = lcn + "\\Campaigns.ini";
+                string file = folder + "\\Campaigns.ini";
                 FileStream fs = new FileStream(file, FileMode.Append, FileAccess.Write);
-                StreamWriter Wrtr = new StreamWriter(fs);
+                StreamWriter writer = new StreamWriter(fs);
                 string txt = username + '~' + mailID + '~' + subject + '~' + count + '~' + DateTime.Now +'~';
-                Wrtr.WriteLine(txt);
-                Wrtr.Close();
+                writer.WriteLine(txt);
+                writer.Close();
             }
             catch (Exception)
             {

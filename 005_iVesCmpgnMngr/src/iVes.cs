@@ -13,32 +13,32 @@ namespace iVesCmpgnMngr
         /// </summary>
         public static List<MailTextField> GetTextField() 
         {
-            List<MailTextField> txtfield = new List<MailTextField>();
-            string cnfgfile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer\\TextField.ini";
-            if (!File.Exists(cnfgfile))
+            List<MailTextField> textFields = new List<MailTextField>();
+            string configFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer\\TextField.ini";
+            if (!File.Exists(configFile))
             {
                 CreateNewTextField();
             }
-            foreach (string myLine in File.ReadAllLines(cnfgfile))
+            foreach (string line in File.ReadAllLines(configFile))
             {
-                string[] myLn = myLine.Split('~');
+                string[] parts = line.Split('~');
                 // A line without '~' is the rest of the text before it, which held a line break.
-                if (myLn.Length < 2)
+                if (parts.Length < 2)
                 {
-                    if (txtfield.Count > 0)
+                    if (textFields.Count > 0)
                     {
-                        txtfield[txtfield.Count - 1].Text += Environment.NewLine + myLine;
+                        textFields[textFields.Count - 1].Text += Environment.NewLine + line;
                     }
                     continue;
                 }
-                MailTextField txtf = new MailTextField();
-                txtf.Code = myLn[0];
+                MailTextField textField = new MailTextField();
+                textField.Code = parts[0];
                 // Only the part up to the next '~' is kept, so text must not contain '~'. For
                 // example, "{Send_Name}~" gives Code "{Send_Name}" and Text "".
-                txtf.Text = myLn[1];
-                txtfield.Add(txtf);
+                textField.Text = parts[1];
+                textFields.Add(textField);
             }
-            return txtfield;
+            return textFields;
         }
         /// <summary>
         /// Overwrites TextField.ini so that every placeholder maps to empty text.
@@ -59,36 +59,29 @@ namespace iVesCmpgnMngr
               "{Send_City/State}~" ,
               "{Unsubscribe}~"
             };
-            String TextFieldpath = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer";
-            if (!Directory.Exists(TextFieldpath))
+            String settingsFolder = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer";
+            if (!Directory.Exists(settingsFolder))
             {
-                Directory.CreateDirectory(TextFieldpath);
+                Directory.CreateDirectory(settingsFolder);
             }
-            try
+            StreamWriter writer = File.CreateText(settingsFolder + "\\TextField.ini");
+            foreach (string field in fields)
             {
-                StreamWriter wrtr = File.CreateText(TextFieldpath + "\\TextField.ini");
-                foreach (string fld in fields)
-                {
-                    wrtr.WriteLine(fld);
-                }
-                wrtr.Close();
+                writer.WriteLine(field);
             }
-            catch (Exception ex)
-            {
-                throw ex;
-            }
+            writer.Close();
         }
-        public static string UpdateTextField(List<MailTextField> txtflds)
+        public static string UpdateTextField(List<MailTextField> textFields)
         {
-            string cnfgfile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer\\TextField.ini";
+            string configFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\\caldaRel\\caldaRelMailer\\TextField.ini";
             try
             {
-                StreamWriter wrtr = File.CreateText(cnfgfile);
-                foreach (MailTextField mailtext in txtflds)
+                StreamWriter writer = File.CreateText(configFile);
+                foreach (MailTextField mailtext in textFields)
                 {
-                    wrtr.WriteLine(mailtext.Code + "~" + mailtext.Text);
+                    writer.WriteLine(mailtext.Code + "~" + mailtext.Text);
                 }
-                wrtr.Close();
+                writer.Close();
                return "ok";
             }
             catch (Exception ex)
@@ -102,34 +95,33 @@ namespace iVesCmpgnMngr
         /// </summary>
         public static string SetMailTextField(string mailbody)
         {
-            List<MailTextField> txtflds = GetTextField();
+            List<MailTextField> textFields = GetTextField();
             string txt = mailbody;
-            foreach (MailTextField txtfld in txtflds)
+            foreach (MailTextField textField in textFields)
             {
-                txt = txt.Replace(txtfld.Code, txtfld.Text);
+                txt = txt.Replace(textField.Code, textField.Text);
             }
             return txt;
         }
-        public static string BuildEmail(string emltxt)
+        public static string BuildEmail(string mailBody)
         {
             // This path is relative to the working directory.
-            string ftr = File.ReadAllText("data\\footer.htm");//get footer from our file
-            int bodyen = emltxt.IndexOf("</body>");
-            string bdy = emltxt;
+            string footer = File.ReadAllText("data\\footer.htm");//get footer from our file
+            int bodyEnd = mailBody.IndexOf("</body>");
+            string body = mailBody;
             // The footer goes before the first lowercase "</body>". If that tag is missing or at
             // index 0, the footer is appended instead.
-            if (bodyen > 0)
+            if (bodyEnd > 0)
             {
-                bdy = emltxt.Insert(bodyen, ftr);
+                body = mailBody.Insert(bodyEnd, footer);
             }
             else
             {
-                bdy = emltxt + ftr;
+                body = mailBody + footer;
             }
             // Placeholders are filled after the footer is added, so tokens inside the footer, such
             // as {Unsubscribe}, are filled too.
-            emltxt = SetMailTextField(bdy);
-            return emltxt;
+            return SetMailTextField(body);
         }
     }
 }

@@ -53,22 +53,22 @@ namespace iVesCnfg
         /// </summary>
         public static mcAccount getMailServer(int id)
         {
-            string cnfgfile = SettingsFile("MailServers.ini");
-            if (File.Exists(cnfgfile))
+            string configFile = SettingsFile("MailServers.ini");
+            if (File.Exists(configFile))
             {
-                foreach (string myLine in File.ReadAllLines(cnfgfile))
+                foreach (string line in File.ReadAllLines(configFile))
                 {
-                    string[] myLn = myLine.Split('~');
-                    if (myLn.Length >= 6 && myLn[0] == id.ToString())
+                    string[] fields = line.Split('~');
+                    if (fields.Length >= 6 && fields[0] == id.ToString())
                     {
-                        mcAccount acc = new mcAccount();
-                        acc.ID = id;
-                        acc.SMTP_Server = myLn[1];
-                        acc.Port = int.Parse(myLn[2]);
-                        acc.LoginID = myLn[3];
-                        acc.Password = myLn[4];
-                        acc.SendEmail = myLn[5];
-                        return acc;
+                        mcAccount account = new mcAccount();
+                        account.ID = id;
+                        account.SMTP_Server = fields[1];
+                        account.Port = int.Parse(fields[2]);
+                        account.LoginID = fields[3];
+                        account.Password = fields[4];
+                        account.SendEmail = fields[5];
+                        return account;
                     }
                 }
             }
@@ -78,20 +78,20 @@ namespace iVesCnfg
         public static mcMailHost getMailHost()
         {
             mcMailHost host = new mcMailHost();
-            string cnfgfile = SettingsFile("MailHost.ini");
-            if (File.Exists(cnfgfile))
+            string configFile = SettingsFile("MailHost.ini");
+            if (File.Exists(configFile))
             {
-                string[] myLn = File.ReadAllText(cnfgfile).Trim().Split('~');
-                if (myLn.Length >= 5)
+                string[] fields = File.ReadAllText(configFile).Trim().Split('~');
+                if (fields.Length >= 5)
                 {
-                    host.WebSite = myLn[0];
-                    host.ImageUrl = myLn[1];
-                    if (myLn[2] != "")
+                    host.WebSite = fields[0];
+                    host.ImageUrl = fields[1];
+                    if (fields[2] != "")
                     {
-                        host.FtpClient.FtpUri = new Uri(myLn[2]);
+                        host.FtpClient.FtpUri = new Uri(fields[2]);
                     }
-                    host.FtpClient.UserName = myLn[3];
-                    host.FtpClient.Password = myLn[4];
+                    host.FtpClient.UserName = fields[3];
+                    host.FtpClient.Password = fields[4];
                 }
             }
             return host;
@@ -99,11 +99,11 @@ namespace iVesCnfg
 
         public static void UpdateMailHost(mcMailHost host)
         {
-            string cnfgfile = SettingsFile("MailHost.ini");
+            string configFile = SettingsFile("MailHost.ini");
             Directory.CreateDirectory(SettingsFolder());
             mcFtpClient ftp = host.FtpClient;
             string uri = ftp.FtpUri == null ? "" : ftp.FtpUri.AbsoluteUri;
-            File.WriteAllText(cnfgfile, host.WebSite + "~" + host.ImageUrl + "~" + uri + "~" + ftp.UserName + "~" + ftp.Password + Environment.NewLine);
+            File.WriteAllText(configFile, host.WebSite + "~" + host.ImageUrl + "~" + uri + "~" + ftp.UserName + "~" + ftp.Password + Environment.NewLine);
         }
     }
 }
