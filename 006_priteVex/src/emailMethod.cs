@@ -10,7 +10,7 @@ namespace priteVex
 {
     class EmailMethod
     {
-        private string befilename = @"data\filteredMail.bmf";
+        private string badEmailFileName = @"data\filteredMail.bmf";
 
         public DataTable GetMailListFile(string filename)
         {
@@ -32,9 +32,9 @@ namespace priteVex
             return dtbl;
         }
 
-        public System.Data.DataTable LoadRaw(string filename)
+        public DataTable LoadRaw(string filename)
         {
-            System.Data.DataTable dtbl = new System.Data.DataTable();
+            DataTable dtbl = new DataTable();
 
             dtbl.TableName = "MailingList";
             string[] columnNames = "Name~Email~Status~Date".Split('~');
@@ -77,11 +77,11 @@ namespace priteVex
                             fields[i] = fields[i].Trim();
                             if (this.IsValidEmail(fields[i]) && !isBadEmail(fields[i]) && !EmailExist(fields[i], dtbl))
                             {
-                                string[] ema = fields[i].Split('@');
+                                string[] nameAndHost = fields[i].Split('@');
                                 DataRow dr = dtbl.NewRow();
                                 dr.BeginEdit();
 
-                                dr[0] = ema[0];
+                                dr[0] = nameAndHost[0];
                                 dr[1] = fields[i];
                                 dr[2] = "ok";
                                 dr[3] = DateTime.Today;
@@ -96,16 +96,16 @@ namespace priteVex
                 sr.Close();
 
             }
-            catch (Exception Ex)
+            catch (Exception ex)
             {
-                MessageBox.Show("The file could not be read!\n" + Ex.Message);
+                MessageBox.Show("The file could not be read!\n" + ex.Message);
             }
             return dtbl;
         }
 
-        public System.Data.DataTable LoadBmc(string filename)
+        public DataTable LoadBmc(string filename)
         {
-            System.Data.DataTable dtbl = new System.Data.DataTable();
+            DataTable dtbl = new DataTable();
             dtbl.TableName = "MailingList";
             string[] columnNames = "Name~Email~Status~Date".Split('~');
             foreach (string col in columnNames) dtbl.Columns.Add(col);
@@ -121,22 +121,22 @@ namespace priteVex
                     {
                         break;
                     }
-                    string[] rows = line.Split('~');
-                    if (rows.Length < 4)
+                    string[] fields = line.Split('~');
+                    if (fields.Length < 4)
                     {
                         continue;
                     }
-                    rows[1] = rows[1].Trim();
+                    fields[1] = fields[1].Trim();
 
-                    if ( IsValidEmail(rows[1]) && !isBadEmail(rows[1]) && !EmailExist(rows[1], dtbl) )
+                    if ( IsValidEmail(fields[1]) && !isBadEmail(fields[1]) && !EmailExist(fields[1], dtbl) )
                     {
                         DataRow dr = dtbl.NewRow();
                         dr.BeginEdit();
 
-                        dr[0] = rows[0];
-                        dr[1] = rows[1];
-                        dr[2] = rows[2];
-                        dr[3] = rows[3];
+                        dr[0] = fields[0];
+                        dr[1] = fields[1];
+                        dr[2] = fields[2];
+                        dr[3] = fields[3];
 
                         dr.EndEdit();
                         dtbl.Rows.Add(dr);
@@ -146,9 +146,9 @@ namespace priteVex
                 sr.Close();
 
             }
-            catch (Exception Ex)
+            catch (Exception ex)
             {
-                MessageBox.Show(Ex.Message);
+                MessageBox.Show(ex.Message);
             }
             return dtbl;
         }
@@ -159,12 +159,12 @@ namespace priteVex
             return Regex.IsMatch(strIn, pattern);
         }
 
-        public bool isBadEmail(string emal)
+        public bool isBadEmail(string email)
         {
-            List<string> bemails = this.getBadEmail();
-            for (int i = 0; i < bemails.Count; i++)
+            List<string> badEmails = this.getBadEmail();
+            for (int i = 0; i < badEmails.Count; i++)
             {
-                if (emal == bemails[i] )
+                if (email == badEmails[i] )
                 {
                     return true;
                 }
@@ -174,7 +174,7 @@ namespace priteVex
 
         public List<string> getBadEmail()
         {
-            return getBadEmailFile(befilename);
+            return getBadEmailFile(badEmailFileName);
         }
 
         public List<string> getBadEmailFile(string filename)
@@ -190,26 +190,26 @@ namespace priteVex
                 }
                 sr.Close();
             }
-            catch (Exception Ex)
+            catch (Exception ex)
             {
-                MessageBox.Show(Ex.Message);
+                MessageBox.Show(ex.Message);
             }
 
             return emails;
         }
 
-        public bool EmailExist(string eml, DataTable dtbl)
+        public bool EmailExist(string email, DataTable dtbl)
         {
-            bool stus = false;
+            bool exists = false;
             foreach (DataRow dr in dtbl.Rows)
             {
-                if (dr[1].ToString() == eml)
+                if (dr[1].ToString() == email)
                 {
-                    stus = true;
+                    exists = true;
                     break;
                 }
             }
-            return stus;
+            return exists;
         }
 
     }
