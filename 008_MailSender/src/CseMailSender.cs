@@ -32,7 +32,6 @@ namespace MailSender
         private SmtpClient client;
         private CampaignEvent MyCampaign;
         private int requestedCount;
-        private int icn;
         private string mailbody;
         private MailCenterList mclist;
         private DataTable MailList;
@@ -68,28 +67,23 @@ namespace MailSender
                 // Sent ... Failed" match none of these and show in blue.
                 if (emlst.Contains("failed"))
                 {
-                    Color c = Color.Red;
-                    outputTextBox.SelectionColor = c;
+                    outputTextBox.SelectionColor = Color.Red;
                 }
                 else if (emlst.Contains("email sent"))
                 {
-                    Color c = Color.Black;
-                    outputTextBox.SelectionColor = c;
+                    outputTextBox.SelectionColor = Color.Black;
                 }
                 else if (emlst.Contains("**Completed List**"))
                 {
-                    Color c = Color.Green;
-                    outputTextBox.SelectionColor = c;
+                    outputTextBox.SelectionColor = Color.Green;
                 }
                 else if (emlst.Contains("**"))
                 {
-                    Color c = Color.Red;
-                    outputTextBox.SelectionColor = c;
+                    outputTextBox.SelectionColor = Color.Red;
                 }
                 else
                 {
-                    Color c = Color.Blue;
-                    outputTextBox.SelectionColor = c;
+                    outputTextBox.SelectionColor = Color.Blue;
                 }
                 
 
@@ -141,12 +135,12 @@ namespace MailSender
                 // message in DoWork.
                 this.mcAttachment = mail.Attachments;
 
-                string[] fn = MyCampaign.Attachlist;
+                string[] attachments = MyCampaign.Attachlist;
 
-                 if (fn.Length > 0)
+                 if (attachments.Length > 0)
                  {
                      
-                     attachlist(fn);
+                     AttachFiles(attachments);
                      
 
                  }
@@ -156,26 +150,19 @@ namespace MailSender
                 requestedCount = MailList.Rows.Count;
 
 
-                    SmtpClient s1 = new SmtpClient(MyCampaign.MailServer.SMTP_Server);
-                    client = s1;
-
-                    s1.Port = MyCampaign.MailServer.Port;
-                    mcAccount mccs = MyCampaign.MailServer;
-
-
-
-                    client.Credentials = new NetworkCredential(mccs.LoginID, mccs.Password);
+                    client = new SmtpClient(MyCampaign.MailServer.SMTP_Server);
+                    client.Port = MyCampaign.MailServer.Port;
+                    mcAccount account = MyCampaign.MailServer;
+                    client.Credentials = new NetworkCredential(account.LoginID, account.Password);
 
                     client.SendCompleted += new SendCompletedEventHandler(this.SendCompletedCallback);
                     this.AutoMode = MyCampaign.mode;
 
-                    this.icn = 1;
 
 
 				progressStatusStrip = new StatusStrip();
-				ToolStripProgressBar t1 = new ToolStripProgressBar();
-				toolStripProgressBar = t1;
-				(t1 as ToolStripControlHost).Enabled = false;
+				toolStripProgressBar = new ToolStripProgressBar();
+				toolStripProgressBar.Enabled = false;
 				toolStripStatusLabel = new ToolStripStatusLabel();
 				progressStatusStrip.Items.Add(toolStripProgressBar);
 				progressStatusStrip.Items.Add(toolStripStatusLabel);
@@ -185,27 +172,23 @@ namespace MailSender
                 flowLayoutPanel1.Height = 35;
                 flowLayoutPanel1.Dock = DockStyle.Bottom;
 
-                SplitContainer s2 = new SplitContainer();
-                this.splitCont1 = s2;
-                s2.Orientation = Orientation.Horizontal;
+                this.splitCont1 = new SplitContainer();
+                this.splitCont1.Orientation = Orientation.Horizontal;
                 this.splitCont1.Dock = DockStyle.Fill;
                 this.splitCont1.SplitterDistance = 58;
 
-                SplitContainer s3 = new SplitContainer();
-                splitCont2 = s3;
-                s3.Orientation = Orientation.Vertical;
+                this.splitCont2 = new SplitContainer();
+                this.splitCont2.Orientation = Orientation.Vertical;
                 this.splitCont2.Dock = DockStyle.Fill;
 
-                RichTextBox r4 = new RichTextBox();
-                this.ConfirmBox = r4;
-                r4.ReadOnly = true;
+                this.ConfirmBox = new RichTextBox();
+                this.ConfirmBox.ReadOnly = true;
                 this.ConfirmBox.Multiline = true;
                 this.ConfirmBox.Dock = DockStyle.Fill;
 
 
-                WebBrowser w5 = new WebBrowser();
-                this.Thumbnail = w5;
-                w5.AllowWebBrowserDrop = false;
+                this.Thumbnail = new WebBrowser();
+                this.Thumbnail.AllowWebBrowserDrop = false;
 
                 this.Thumbnail.DocumentCompleted += new WebBrowserDocumentCompletedEventHandler(this.Thumbnail_DocumentCompleted);
                
@@ -217,15 +200,13 @@ namespace MailSender
                 this.splitCont2.SplitterDistance = 90;
                 this.splitCont1.Panel1.Controls.Add(this.splitCont2);
 
-                RichTextBox r6 = new RichTextBox();
-                outputTextBox = r6;
-                r6.ReadOnly = true;
+                this.outputTextBox = new RichTextBox();
+                this.outputTextBox.ReadOnly = true;
                 this.outputTextBox.Height = 200;
                 this.outputTextBox.Width = 400;
                 outputTextBox.Dock = DockStyle.Top;
                 this.outputTextBox.Text = "Ready";
-				Color c2 = Color.White;
-				(outputTextBox as TextBoxBase).BackColor = c2;
+				outputTextBox.BackColor = Color.White;
                 
 
 
@@ -233,32 +214,29 @@ namespace MailSender
 
                 this.Controls.Add(splitCont1);
 
-                Button _Go = new Button();
-                goButton = _Go;
-                (_Go as ButtonBase).Text = "&Start";
+                this.goButton = new Button();
+                this.goButton.Text = "&Start";
                 this.goButton.Anchor = ((AnchorStyles)(AnchorStyles.Right));
-                this.goButton.Click += new System.EventHandler(this.button1_Click);
+                this.goButton.Click += new System.EventHandler(this.goButton_Click);
                 flowLayoutPanel1.Controls.Add(this.goButton);
-                Button _Stop = new Button();
-                this.stopButton = _Stop;
-                (_Stop as ButtonBase).Text = "&Close";
+                this.stopButton = new Button();
+                this.stopButton.Text = "&Close";
                 this.stopButton.Anchor = ((AnchorStyles)(AnchorStyles.Right));
-                this.stopButton.Click += new System.EventHandler(this.button2_Click);
+                this.stopButton.Click += new System.EventHandler(this.stopButton_Click);
                 flowLayoutPanel1.Controls.Add(this.stopButton);
                 this.Controls.Add(flowLayoutPanel1);
 
                 this.Controls.Add(progressStatusStrip);
-                BackgroundWorker _Background = new BackgroundWorker();
-                backgroundWorker = _Background;
-                _Background.WorkerReportsProgress = true;
-				backgroundWorker.DoWork += new System.ComponentModel.DoWorkEventHandler(this.backgroundWorker1_DoWork);
-				backgroundWorker.RunWorkerCompleted += new System.ComponentModel.RunWorkerCompletedEventHandler(this.backgroundWorker1_RunWorkerCompleted);
-				backgroundWorker.ProgressChanged += new System.ComponentModel.ProgressChangedEventHandler(this.backgroundWorker1_ProgressChanged);
+                this.backgroundWorker = new BackgroundWorker();
+                this.backgroundWorker.WorkerReportsProgress = true;
+				backgroundWorker.DoWork += new System.ComponentModel.DoWorkEventHandler(this.backgroundWorker_DoWork);
+				backgroundWorker.RunWorkerCompleted += new System.ComponentModel.RunWorkerCompletedEventHandler(this.backgroundWorker_RunWorkerCompleted);
+				backgroundWorker.ProgressChanged += new System.ComponentModel.ProgressChangedEventHandler(this.backgroundWorker_ProgressChanged);
                 StartPosition = FormStartPosition.CenterParent;
                 
                 
                 // With no title-bar close box, the buttons are the only way out, so every exit
-                // goes through button2_Click and its logging.
+                // goes through stopButton_Click and its logging.
                 ControlBox = false;
             }
             catch
@@ -272,10 +250,9 @@ namespace MailSender
 
         private void DisposeComponents()
         {
-            Container c3 = components;
-            if (c3 != null)
+            if (components != null)
             {
-                (c3 as IDisposable).Dispose();
+                components.Dispose();
             }
         }
 
@@ -303,11 +280,9 @@ namespace MailSender
         {
             ComponentResourceManager resources = new ComponentResourceManager(typeof(CseMailSender));
             this.SuspendLayout();
-			SizeF s = new SizeF(6f, 13f);
-			AutoScaleDimensions = s;
+			AutoScaleDimensions = new SizeF(6f, 13f);
 			this.AutoScaleMode = AutoScaleMode.Font;
-			Size s2 = new Size(438, 422);
-			ClientSize = s2;
+			ClientSize = new Size(438, 422);
 			FormBorderStyle = FormBorderStyle.FixedToolWindow;
             this.Icon = ((System.Drawing.Icon)(resources.GetObject("$this.Icon")));
 			this.Name = "CseMailSender";
@@ -318,17 +293,17 @@ namespace MailSender
         }
 
         // type guards
-        private bool IsSmtpException(Exception u)
+        private bool IsSmtpException(Exception ex)
         {
-            return u is SmtpException;
+            return ex is SmtpException;
         }
 
-        private bool IsSmtpFailedRecipientException(Exception u)
+        private bool IsSmtpFailedRecipientException(Exception ex)
         {
-            return u is SmtpFailedRecipientException;
+            return ex is SmtpFailedRecipientException;
         }
 
-        private void attachlist(string[] filenames)
+        private void AttachFiles(string[] filenames)
         {
             for (int n = 0; n < filenames.Length; n++)
             {
@@ -359,13 +334,11 @@ namespace MailSender
         {
             CampaignEvent m = MyCampaign;
 
-            Color c3 = Color.Yellow;
-            (ConfirmBox as TextBoxBase).BackColor = c3;
+            ConfirmBox.BackColor = Color.Yellow;
 
             ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
 
-                Color c4 = Color.Blue;
-                ConfirmBox.SelectionColor = c4;
+                ConfirmBox.SelectionColor = Color.Blue;
                 ConfirmBox.SelectedText = "\tJOB TASK CONFIRMATION " + Environment.NewLine;
 
                 SetTitle();
@@ -375,8 +348,7 @@ namespace MailSender
                 SetText();
                 ConfirmBox.SelectedText = m.CampaignName + Environment.NewLine;
 
-                Color c5 = Color.DarkBlue;
-                ConfirmBox.SelectionColor = c5;
+                ConfirmBox.SelectionColor = Color.DarkBlue;
                 SetPrompt();
                 ConfirmBox.SelectedText = "   - Event: ";
                 SetText();
@@ -414,11 +386,11 @@ namespace MailSender
 
                 // The estimate allows 3000 ms per address. Example: 250 rows is 750 s, or 12.5
                 // minutes.
-                double StimeMins = Math.Round((MailList.Rows.Count * 3000 * 0.001) / 60,2);
+                double estimatedMinutes = Math.Round((MailList.Rows.Count * 3000 * 0.001) / 60,2);
                 SetPrompt();
                 ConfirmBox.SelectedText = "   - Estimated Time: ";
                 SetText();
-                ConfirmBox.SelectedText = StimeMins + " minutes.";
+                ConfirmBox.SelectedText = estimatedMinutes + " minutes.";
 
                 
 
@@ -444,26 +416,23 @@ namespace MailSender
 
         private void SetPrompt()
         {
-            Color c6 = Color.DarkBlue;
-            ConfirmBox.SelectionColor = c6;
+            ConfirmBox.SelectionColor = Color.DarkBlue;
             ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
         }
 
         private void SetText()
         {
-            Color c7 = Color.DarkGreen;
-            ConfirmBox.SelectionColor = c7;
+            ConfirmBox.SelectionColor = Color.DarkGreen;
             ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Regular);
         }
 
         private void SetTitle()
         {
-            Color c8 = Color.Blue;
-            ConfirmBox.SelectionColor = c8;
+            ConfirmBox.SelectionColor = Color.Blue;
             ConfirmBox.SelectionFont = new Font("Arial", 9, FontStyle.Bold);
         }
 
-        private void button1_Click(object sender, EventArgs e)
+        private void goButton_Click(object sender, EventArgs e)
         {
             StartEvent();
             
@@ -472,7 +441,7 @@ namespace MailSender
         private void StartEvent()
         {
             goButton.Enabled = false;
-			(toolStripProgressBar as ToolStripControlHost).Enabled = true;
+			toolStripProgressBar.Enabled = true;
 
             outputTextBox.Clear();
 
@@ -482,15 +451,15 @@ namespace MailSender
             DateTime s = DateTime.Now;
             CampaignEvent m = MyCampaign;
 
-            string tag = "~";
+            string separator = "~";
             // Log fields are '~'-separated: campaign, event, time, "Started", row count, mode,
             // "---".
-            string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Started~" + MailList.Rows.Count + "~" + SendMode() + "~" + "---";
+            string logLine = m.CampaignName + separator + m.EventName + separator + s + "~Started~" + MailList.Rows.Count + "~" + SendMode() + "~" + "---";
 
             
             
-            this.logtext = LogList;
-            CampaignMethod.EventsLog(LogList);
+            this.logtext = logLine;
+            CampaignMethod.EventsLog(logLine);
             RegisterCampaignEvent();
 
             this.backgroundWorker.WorkerSupportsCancellation = true;
@@ -534,7 +503,7 @@ namespace MailSender
         /// initial "&amp;Close" and the final "&amp;Finish" match neither, so they close without
         /// logging.
         /// </summary>
-        private void button2_Click(object sender, EventArgs e)
+        private void stopButton_Click(object sender, EventArgs e)
         {
             if (stopButton.Text == "Cancel")
             {
@@ -546,13 +515,13 @@ namespace MailSender
 
                 
                 DateTime s = DateTime.Now;
-                string tag = "~";
+                string separator = "~";
                 CampaignEvent m = MyCampaign;
 
-                string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Cancelling~" + 0 + "~" + SendMode() + "~" + "---";
+                string logLine = m.CampaignName + separator + m.EventName + separator + s + "~Cancelling~" + 0 + "~" + SendMode() + "~" + "---";
 
-                logtext = LogList;
-                CampaignMethod.EventsLog(LogList);
+                logtext = logLine;
+                CampaignMethod.EventsLog(logLine);
 
             }
             else if (stopButton.Text == "Close")
@@ -560,13 +529,13 @@ namespace MailSender
                 CampaignEvent m = MyCampaign;
 
                 DateTime s = DateTime.Now;
-                string tag = "~";
+                string separator = "~";
 
-                string LogList = m.CampaignName + tag + m.EventName + tag + s + "~Canceled~" + 0 + "~" + SendMode() + "~" + "---";
+                string logLine = m.CampaignName + separator + m.EventName + separator + s + "~Canceled~" + 0 + "~" + SendMode() + "~" + "---";
 
                 
-                logtext = LogList;
-                CampaignMethod.EventsLog(LogList);
+                logtext = logLine;
+                CampaignMethod.EventsLog(logLine);
 
                 // The message being sent goes out first, so that the worker and its completion
                 // handler are done with the window before it closes.
@@ -588,24 +557,24 @@ namespace MailSender
         }
         private void SendCompletedCallback(object sender, AsyncCompletedEventArgs e)
         {
-            string s = (string)e.UserState;
+            string token = (string)e.UserState;
 
-            string ress;
+            string result;
             if (e.Error != null)
             {
-                ress = "error. " + s + " " + e.Error.ToString();
+                result = "error. " + token + " " + e.Error.ToString();
             }
             else
             {
-                ress = "ok. " + s;
+                result = "ok. " + token;
             }
 
-            this.AppendText(ress);
+            this.AppendText(result);
 
         }
         
 
-        private void backgroundWorker1_DoWork(object sender, DoWorkEventArgs e)
+        private void backgroundWorker_DoWork(object sender, DoWorkEventArgs e)
         {
 
             // Reset on every run so that a previous cancel does not stop a new run.
@@ -615,7 +584,7 @@ namespace MailSender
 
             // Campaign-wide placeholders are replaced once, here, before the loop. Only
             // {Recvr_Name} and {Recvr_Email} are replaced per row.
-            string mailcompose = iVes.BuildEmail(File.ReadAllText(mailbody, Encoding.Unicode));
+            string mailText = iVes.BuildEmail(File.ReadAllText(mailbody, Encoding.Unicode));
             
             this.backgroundWorker.ReportProgress(0, "Working...");
 
@@ -623,20 +592,20 @@ namespace MailSender
 
             //mailer define
 
-            mailcompose = mailcompose.Replace("mc_ms_id", MyCampaign.MailID);
+            mailText = mailText.Replace("mc_ms_id", MyCampaign.MailID);
 
             //unsubscription
 
-            mailcompose = mailcompose.Replace("mc_cs_name", MyCampaign.MailID.Split('-')[0]);
-            mailcompose = mailcompose.Replace("cs_email_subject", MyCampaign.Subject);
-            mailcompose = mailcompose.Replace("&web_host;", MyCampaign.McWebHost);
+            mailText = mailText.Replace("mc_cs_name", MyCampaign.MailID.Split('-')[0]);
+            mailText = mailText.Replace("cs_email_subject", MyCampaign.Subject);
+            mailText = mailText.Replace("&web_host;", MyCampaign.McWebHost);
             
                         
             
-            int errcount = 0;
+            int errorCount = 0;
 
 
-            foreach (DataRow r1 in MailList.Rows)
+            foreach (DataRow row in MailList.Rows)
             {
                 // The loop checks this flag rather than CancellationPending, so a cancel takes
                 // effect only between messages.
@@ -647,21 +616,21 @@ namespace MailSender
 
 
 
-                MailMessage m1 = new MailMessage();
+                MailMessage message = new MailMessage();
                 CampaignEvent m = MyCampaign;
 
                 // The sender is passed as one "Name<address>" string and parsed by MailAddress.
-                MailAddress from2 = new MailAddress(m.SenderName + "<" + m.MailServer.SendEmail + ">");
-                m1.From = from2;
+                MailAddress fromAddress = new MailAddress(m.SenderName + "<" + m.MailServer.SendEmail + ">");
+                message.From = fromAddress;
 
 
                 if (mcAttachment != null)
                 {
-                    foreach (Attachment path in mcAttachment)
+                    foreach (Attachment attachment in mcAttachment)
                     {
                         // The same attachment goes with every message: its file is read again from the start.
-                        path.ContentStream.Position = 0;
-                        m1.Attachments.Add(path);
+                        attachment.ContentStream.Position = 0;
+                        message.Attachments.Add(attachment);
                     }
                 }
 
@@ -670,9 +639,9 @@ namespace MailSender
                 // Column 1 may hold several addresses separated by ';', and each one goes to To. A
                 // blank cell or a malformed address leaves To empty, so the send throws and the
                 // row is counted as failed.
-                if (r1[1].ToString().Trim().Length > 0)
+                if (row[1].ToString().Trim().Length > 0)
                 {
-                    string[] mails = r1[1].ToString().Split(';');
+                    string[] mails = row[1].ToString().Split(';');
 
                     for (int k = 0; k < mails.Length; k++)
                     {
@@ -680,7 +649,7 @@ namespace MailSender
                         try
                         {
                             MailAddress to = new MailAddress(s);
-                            m1.To.Add(to);
+                            message.To.Add(to);
                         }
                         catch (FormatException) { }
                         catch (ArgumentException) { }
@@ -690,32 +659,32 @@ namespace MailSender
                 // Column 1 is either "Name <user@host>" or a bare address. "Name <user@host>"
                 // gives the name "Name " (trailing space kept) and the email "user@host". A bare
                 // "user@host" gives the name "user" and the whole cell as the email.
-                string[] seg = r1[1].ToString().Split('<');
+                string[] nameAndEmail = row[1].ToString().Split('<');
 
-                string comm;
+                string body;
 
-                if (seg.Length > 1)
+                if (nameAndEmail.Length > 1)
                 {
-                    comm = mailcompose.Replace("{Recvr_Name}", seg[0]);
+                    body = mailText.Replace("{Recvr_Name}", nameAndEmail[0]);
                     
-                    string seg2 = seg[1].Replace(">", "");
-                    comm = comm.Replace("{Recvr_Email}", seg2);
+                    string email = nameAndEmail[1].Replace(">", "");
+                    body = body.Replace("{Recvr_Email}", email);
                 }
                 else 
                 {
-                    string[] seg22 = r1[1].ToString().Split('@');
-                    comm = mailcompose.Replace("{Recvr_Name}", seg22[0]);
+                    string[] emailParts = row[1].ToString().Split('@');
+                    body = mailText.Replace("{Recvr_Name}", emailParts[0]);
 
-                    comm = comm.Replace("{Recvr_Email}", r1[1].ToString());
+                    body = body.Replace("{Recvr_Email}", row[1].ToString());
                 }
                 
                 
 
 
-                m1.Body = comm;
-                m1.Subject = MyCampaign.Subject;
-                m1.IsBodyHtml = MyCampaign.IsHTML;
-                m1.Priority = (MailPriority)MyCampaign.Priority;
+                message.Body = body;
+                message.Subject = MyCampaign.Subject;
+                message.IsBodyHtml = MyCampaign.IsHTML;
+                message.Priority = (MailPriority)MyCampaign.Priority;
 
                 
 
@@ -724,44 +693,43 @@ namespace MailSender
                 // Example: row 3 of 12 gives ratio 0.25 and a progress value of 25. requestedCount
                 // is non-zero whenever the loop body runs.
                 float ratio = (float)count / (float)requestedCount;
-                int progressPercentage1 = (int)(ratio * 100);
+                int progressPercentage = (int)(ratio * 100);
 
                 try
                 {
-                    string res = SendMessage(m1);
+                    string res = SendMessage(message);
                     // This 2-second pause runs only when SendMessage returns; it is skipped when
                     // it throws.
                     Thread.Sleep(2000);
                     
                     if (res == "ok")
                     {
-                        res = count + "-" + r1[1].ToString() + " Sent ok";
+                        res = count + "-" + row[1].ToString() + " Sent ok";
                     }
                     else
                     {
-                        res = count + "-" + r1[1].ToString() + " " + res;
+                        res = count + "-" + row[1].ToString() + " " + res;
                     }
                     
                     this.AppendText(res);
                 }
-                catch (Exception u)
+                catch (Exception ex)
                 {
-                    string ress = count + "-" + r1[1].ToString() + " failed " + u.Message;
-                    this.AppendText(ress);
-                    errcount = errcount + 1;
+                    string result = count + "-" + row[1].ToString() + " failed " + ex.Message;
+                    this.AppendText(result);
+                    errorCount = errorCount + 1;
                     
                 }
 
-                // Only exceptions that escape SendMessage increase errcount. Recipient failures
+                // Only exceptions that escape SendMessage increase errorCount. Recipient failures
                 // caught inside SendMessage come back as a "failed-" string and still count as
                 // sent. Example: 2 errors after 8 rows gives ratio 0.25 and success 75.
-                ratio = (float)errcount / (float)count;
-                float success = 0;
-                success = (float)(100 - (ratio * 100));
+                ratio = (float)errorCount / (float)count;
+                float success = 100 - (ratio * 100);
 
-                string status = count + " of " + requestedCount + " Sent - " + errcount + " failed - " + success + " success";
+                string status = count + " of " + requestedCount + " Sent - " + errorCount + " failed - " + success + " success";
 
-                this.backgroundWorker.ReportProgress(progressPercentage1, status);
+                this.backgroundWorker.ReportProgress(progressPercentage, status);
 
 
 
@@ -776,18 +744,17 @@ namespace MailSender
             {
                 // With an empty list, count stays 0 and the float division gives NaN, which is
                 // then shown and written to the log.
-                float ratio = (float)errcount / (float)count;
-                float success = 0;
-                success = (float)(100 - (ratio * 100));
+                float ratio = (float)errorCount / (float)count;
+                float success = 100 - (ratio * 100);
 
-                string rest = count + " of " + requestedCount + " email Sent - " + errcount + " Failed - " + success + " success";
-                this.AppendText(rest);
+                string result = count + " of " + requestedCount + " email Sent - " + errorCount + " Failed - " + success + " success";
+                this.AppendText(result);
 
-                string tag = "~";
+                string separator = "~";
                 // This summary becomes the tail of the "completed" log line in RunWorkerCompleted.
-                // After a cancel, logtext still holds the "Cancelling" line from button2_Click,
+                // After a cancel, logtext still holds the "Cancelling" line from stopButton_Click,
                 // and that line is nested instead.
-                this.logtext = count + " of " + requestedCount + tag + errcount + tag + success + "%";
+                this.logtext = count + " of " + requestedCount + separator + errorCount + separator + success + "%";
                 this.backgroundWorker.ReportProgress(100, "Complete!");
             }
 
@@ -795,7 +762,7 @@ namespace MailSender
             
         }
 
-        private void backgroundWorker1_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
+        private void backgroundWorker_RunWorkerCompleted(object sender, RunWorkerCompletedEventArgs e)
         {
             // Only exceptions that escape DoWork arrive here, and each is shown. Per-message
             // failures are caught inside the loop.
@@ -819,18 +786,18 @@ namespace MailSender
             }
 
             DateTime s = DateTime.Now;
-            string tag = "~";
+            string separator = "~";
             CampaignEvent m = MyCampaign;
 
-            string LogList = m.CampaignName + tag + m.EventName + tag + s + "~completed~" + logtext;
+            string logLine = m.CampaignName + separator + m.EventName + separator + s + "~completed~" + logtext;
 
-            logtext = LogList;
+            logtext = logLine;
 
-            CampaignMethod.EventsLog(LogList);
+            CampaignMethod.EventsLog(logLine);
 
             
             this.stopButton.Text = "&Finish";
-			(toolStripProgressBar as ToolStripControlHost).Enabled = false;
+			toolStripProgressBar.Enabled = false;
             this.goButton.Enabled = false;
             this.Text = "caldaRelMailer";
 
@@ -849,7 +816,7 @@ namespace MailSender
 
         }
 
-        private void backgroundWorker1_ProgressChanged(object sender, ProgressChangedEventArgs e)
+        private void backgroundWorker_ProgressChanged(object sender, ProgressChangedEventArgs e)
         {
             
 
@@ -861,7 +828,6 @@ namespace MailSender
                 this.Text = "Mail Sender Progress: " + e.ProgressPercentage + "% - " + e.UserState ;
                 
                 
-                icn = 0;
             
         }
         private string SendMessage(MailMessage mail)
@@ -869,7 +835,6 @@ namespace MailSender
             //try to send
 
 
-            int fi;
             string res = "";
             try
             {
@@ -881,23 +846,23 @@ namespace MailSender
                 res = "ok";
 
             }
-            catch (SmtpFailedRecipientsException u)
+            catch (SmtpFailedRecipientsException ex)
             {
                 // Each failed recipient adds its own "failed-" text, so the row is shown in red. A
                 // busy or unavailable mailbox adds a 5-second pause per recipient. Any other
                 // exception goes on to the catch in DoWork.
-                for (fi = 0; fi < u.InnerExceptions.Length; fi++)
+                for (int i = 0; i < ex.InnerExceptions.Length; i++)
                 {
-                    SmtpStatusCode s = u.InnerExceptions[fi].StatusCode;
+                    SmtpStatusCode s = ex.InnerExceptions[i].StatusCode;
                     if (s == SmtpStatusCode.MailboxBusy || s == SmtpStatusCode.MailboxUnavailable)
                     {
-                        res = res + "failed-" + u.InnerExceptions[fi];
+                        res = res + "failed-" + ex.InnerExceptions[i];
                         Thread.Sleep(5000);
                         
                     }
                     else
                     {
-                        res = res + "failed-" + u.InnerExceptions[fi];
+                        res = res + "failed-" + ex.InnerExceptions[i];
                         
                     }
                 }

@@ -12,9 +12,7 @@ namespace MailSender
     /// addresses.
     /// </summary>
     public class MailCenterList: IDisposable
-    { /// <summary>
-      /// It's constructor
-      /// </summary>
+    {
         public MailCenterList()
         {
         }
@@ -27,70 +25,64 @@ namespace MailSender
         public DataTable GetRawList(string fname)
         {
             // Rows are filled by column index, so Name, Email, Status, Date must keep this order.
-            var mList = new DataTable();
-            mList.TableName = "MailingList";
-            mList.Columns.Add("Name");
-            mList.Columns.Add("Email");
-            mList.Columns.Add("Status");
-            mList.Columns.Add("Date");
+            var mailList = new DataTable();
+            mailList.TableName = "MailingList";
+            mailList.Columns.Add("Name");
+            mailList.Columns.Add("Email");
+            mailList.Columns.Add("Status");
+            mailList.Columns.Add("Date");
             try
             {
-                string line, temp;
-                string[] arr;
+                string line, entry;
+                string[] entries;
                 string[] nameParts;
                 DataRow dr;
-                char[] cc;
-                using (var readfile = new StreamReader(fname))
+                using (var reader = new StreamReader(fname))
                 {
-                    while (readfile.Peek() >= 0)
+                    while (reader.Peek() >= 0)
                     {
-                        line = readfile.ReadLine();
+                        line = reader.ReadLine();
                         // One line may hold several entries separated by ';'.
-                        arr = line.Split(new char[] { ';' });
-                        for (int i = 0; i < arr.Length; i++)
+                        entries = line.Split(new char[] { ';' });
+                        for (int i = 0; i < entries.Length; i++)
                         {
-                            temp = arr[i];
-                            if (temp.Contains("<"))
+                            entry = entries[i];
+                            if (entry.Contains("<"))
                             {
-                                cc = new char[] { '>' };
-                                var cc1 = new char[] { '<' };
-                                nameParts = temp.Trim(cc).Split(cc1);
+                                nameParts = entry.Trim('>').Split('<');
                                 nameParts[1] = nameParts[1].Trim();
                                 // Checks run in order: format, already in the table, then the
                                 // filtered list, which is reread from disk for each candidate.
                                 if (isValidEmail(nameParts[1]))
-                                    if (!EmailExist(nameParts[1], mList))
+                                    if (!EmailExist(nameParts[1], mailList))
                                         if (!isBadEmail(nameParts[1]))
                                         {
-                                            dr = mList.NewRow();
+                                            dr = mailList.NewRow();
                                             dr.BeginEdit();
                                             dr[0] = nameParts[0];
                                             dr[1] = nameParts[1];
                                             dr[2] = "---";
-                                            var t = DateTime.Today;
-                                            dr[3] = t;
+                                            dr[3] = DateTime.Today;
                                             dr.EndEdit();
-                                            mList.Rows.Add(dr);
+                                            mailList.Rows.Add(dr);
                                         }
                             }
                             else
                             {
-                                temp = temp.Trim();
-                                if (isValidEmail(temp))
-                                    if (!EmailExist(temp, mList))
-                                        if (!isBadEmail(temp))
+                                entry = entry.Trim();
+                                if (isValidEmail(entry))
+                                    if (!EmailExist(entry, mailList))
+                                        if (!isBadEmail(entry))
                                         {
-                                            cc = new char[] { '@' };
-                                            var arrt = temp.Split(cc);
-                                            dr = mList.NewRow();
+                                            var emailParts = entry.Split('@');
+                                            dr = mailList.NewRow();
                                             dr.BeginEdit();
-                                            dr[0] = arrt[0];
-                                            dr[1] = temp;
+                                            dr[0] = emailParts[0];
+                                            dr[1] = entry;
                                             dr[2] = "ok";
-                                            var t = DateTime.Today;
-                                            dr[3] = t;
+                                            dr[3] = DateTime.Today;
                                             dr.EndEdit();
-                                            mList.Rows.Add(dr);
+                                            mailList.Rows.Add(dr);
                                         }
 
                             }
@@ -98,7 +90,7 @@ namespace MailSender
                     }
                     // Marks all added rows Unchanged, so later edits are tracked against the
                     // loaded list.
-                    mList.AcceptChanges();
+                    mailList.AcceptChanges();
                 }
             }
             catch (Exception e)
@@ -107,7 +99,7 @@ namespace MailSender
                 // far are still returned.
                 System.Windows.Forms.MessageBox.Show(e.Message, "Mail List Loader", MessageBoxButtons.OK);
             }
-            return mList;
+            return mailList;
         }
 
         /// <summary>
@@ -126,15 +118,15 @@ namespace MailSender
         /// <summary>
         /// Check duplicate email address
         /// </summary>
-        /// <param name="eml">new email address for validate</param>
-        /// <param name="mlist">mailing list</param>
+        /// <param name="email">new email address for validate</param>
+        /// <param name="mailList">mailing list</param>
         /// <returns>true if the email already existed in the mailing list</returns>
 
-        private bool EmailExist(string eml, DataTable mlist)
+        private bool EmailExist(string email, DataTable mailList)
         {
-            foreach (DataRow dr in mlist.Rows)
+            foreach (DataRow dr in mailList.Rows)
             {
-                if (Equals(dr[1], eml)) return true;
+                if (Equals(dr[1], email)) return true;
             }
             return false;
         }
@@ -145,34 +137,34 @@ namespace MailSender
         /// <returns>filtered emails</returns>
         private List<string> getBadEmail()
         {
-            StreamReader read;
-            var mlist = new List<string>();
+            StreamReader reader;
+            var badEmails = new List<string>();
             try
             {
                 // Resolved against the current working directory; an unreadable file yields an
                 // empty or partial list.
-                read = new StreamReader(@"data\filteredMail.bmf");
-                while (read.Peek() >= 0)
+                reader = new StreamReader(@"data\filteredMail.bmf");
+                while (reader.Peek() >= 0)
                 {
-                    string str = read.ReadLine();
-                    mlist.Add(str.Trim());
+                    string line = reader.ReadLine();
+                    badEmails.Add(line.Trim());
                 }
-                read.Close();
+                reader.Close();
             }
             catch (Exception) { }
-            return mlist;
+            return badEmails;
         }
 
         /// <summary>
         /// Check spam email
         /// </summary>
-        /// <param name="emal">email address</param>
+        /// <param name="email">email address</param>
         /// <returns>true if the email is in the spam list</returns>
-        private bool isBadEmail(string emal)
+        private bool isBadEmail(string email)
         {
-            foreach (string e in getBadEmail())
+            foreach (string badEmail in getBadEmail())
             {
-                if (e.ToLower() == emal.ToLower()) return true;
+                if (badEmail.ToLower() == email.ToLower()) return true;
             }
             return false;
         }

@@ -17,10 +17,10 @@ namespace MailSender
         /// </summary>
         protected string mailSent;
         SmtpClient client;
-        public SendEmail(mcAccount mhost)
+        public SendEmail(mcAccount account)
         {
-            client = new SmtpClient(mhost.SMTP_Server);
-            client.Credentials = new NetworkCredential(mhost.LoginID, mhost.Password);
+            client = new SmtpClient(account.SMTP_Server);
+            client.Credentials = new NetworkCredential(account.LoginID, account.Password);
             client.SendCompleted += new
               SendCompletedEventHandler(SendCompletedCallback);
         }
@@ -34,15 +34,15 @@ namespace MailSender
 
             if (e.Cancelled)
             {
-                mailSent = string.Concat("canceled. ", token);
+                mailSent = "canceled. " + token;
             }
             else if (e.Error != null)
             {
-                mailSent = string.Concat(string.Concat(string.Concat("error. ", token), " "), e.Error.ToString());
+                mailSent = "error. " + token + " " + e.Error;
             }
             else
             {
-                mailSent = string.Concat("ok. ", token);
+                mailSent = "ok. " + token;
             }
         }
         /// <summary>
@@ -52,23 +52,18 @@ namespace MailSender
         /// <returns>sending status</returns>
         public string SendMessage(MailMessage mail)
         {
-                int i;
-                SmtpFailedRecipientsException iRec = null;
-                SmtpStatusCode statusCode;
-                Exception iex = null;
                 string userState = "Sending emails";
                 mailSent = "";
                 try
                 {
                     client.Send(mail);
-                    mailSent = string.Concat("ok. ", userState);
+                    mailSent = "ok. " + userState;
                 }
                 catch (SmtpFailedRecipientsException sfre)
                 {
-                    iRec = sfre;
-                    for (i = 0; i < iRec.InnerExceptions.Length; i++)
+                    for (int i = 0; i < sfre.InnerExceptions.Length; i++)
                     {
-                        statusCode = iRec.InnerExceptions[i].StatusCode;
+                        SmtpStatusCode statusCode = sfre.InnerExceptions[i].StatusCode;
                         if (statusCode == SmtpStatusCode.MailboxBusy ||
                             statusCode == SmtpStatusCode.MailboxUnavailable)
                         {
@@ -76,24 +71,22 @@ namespace MailSender
                             // whole message synchronously, once per such recipient.
                             Thread.Sleep(5000);
                             client.Send(mail);
-                            mailSent = string.Concat("ok. ", userState);
+                            mailSent = "ok. " + userState;
                         }
                         else
                         {
                             // Other recipient failures are appended to the current status.
                             mailSent += string.Concat("Message failed to ",
-                              iRec.InnerExceptions[i].ToString());
+                              sfre.InnerExceptions[i].ToString());
                         }
                     }
                 }
-                catch (Exception ex)
+                catch (Exception)
                 {
-                    iex = ex;
                     mailSent += "Message Error";
-                    string tmp = iex.ToString();
                 }
                 return mailSent;
-        } //end SendMessage()
+        }
 
         protected virtual void Dispose(bool disposing)
         {
