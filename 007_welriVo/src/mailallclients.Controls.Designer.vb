@@ -1,6 +1,62 @@
 Partial Class mailallclients
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents BulletToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NumberToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertToHyperlinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RemoveHyperlinkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip6 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents NewToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PrintToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CutToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CopyToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PasteToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnFind As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnReplace As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnunderline As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnItalic As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBold As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnFont As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnTextColor As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BackgroundColor As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnBullet As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnNumbering As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnHyperLink As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents btnTagProperty As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnInsertCode As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents PictureToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TableToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RowToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ColumnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HorizontalLineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DivisionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents headinglist As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents btnHeader As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PrintToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents FormsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FormToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ButtonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckboxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SubmitButtonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HiddenFieldToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InputFieldToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PasswordFieldToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetButtonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RadioButtonToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextAreaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DropDownListToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ScriptTagToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnStyle As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents InlineStyleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NewStyleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cssstyles As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btnSplitView As System.Windows.Forms.ToolStripSplitButton
     Friend WithEvents DesignBoxToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextOnlyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
