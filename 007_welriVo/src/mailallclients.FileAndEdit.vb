@@ -1,13 +1,8 @@
 Imports System.IO
 Imports System.Runtime.InteropServices
 Imports System.Web
-Imports welriVo.healthcheck
-Imports iVesCnfg.Config
 Imports iVesCnfg
-Imports welriVo.tagset
 Imports iVesCmpgnMngr
-Imports HtmlTagSet.htag
-Imports cynefen.CSV
 
 Partial Public Class mailallclients
     Inherits System.Windows.Forms.Form

@@ -176,23 +176,15 @@ Partial Public Class mailallclients
     Sub InsHeadings()
         Dim i As Integer
         Dim j As Integer
-        Dim htmlstr As String
         Dim headsize As String
-        Dim fontsize As String
         Dim newhead As String
         Dim headtag As String
-        Dim st As Integer
-        Dim l As Integer
         Dim tagin As String
         Dim tagout As String
         Dim tagin2 As String
         Dim tagout2 As String
-        Dim colors As String
-        Dim tagin3 As String
         Dim i2 As Integer
         Dim j2 As Integer
-        Dim tagout3 As String
-        Dim tagin4 As String
 
         Dim fullTag As String
         fullTag = MailBody.SelectedText
@@ -434,7 +426,6 @@ Partial Public Class mailallclients
 
     Private Sub InsertPicture()
         Dim fullTag As String
-        Dim tagout As String
         Dim t As DialogResult
         fullTag = GetTag(MailBody.SelectedText)
         Dim imageDg As New PictureDialog
@@ -459,7 +450,6 @@ Partial Public Class mailallclients
     End Sub
 
     Private Sub AddTableRow()
-        Dim tagout As String
         Dim tagin As String
         Dim fullTag As String
         fullTag = GetFullTag(MailBody.SelectedText)
@@ -487,7 +477,7 @@ Partial Public Class mailallclients
                 ' Whatever GetIdName returns after "Td_" is converted to an Integer here, so it
                 ' must be numeric.
                 k = GetIdName("Td_").Replace("Td_", "")
-                Dim itr, cnt As Integer
+                Dim itr As Integer
                 Dim found As Boolean
                 For itr = 1 To UBound(itemArray)
                     found = False

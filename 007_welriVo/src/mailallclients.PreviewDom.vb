@@ -1,7 +1,4 @@
 Imports System.Text
-Imports cynefen.Core.Components
-Imports cynefen.Core.Components.Definitions.Web
-Imports cynefen.Core.Components.UI.Web
 Imports HtmlTagSet
 Imports iVesCmpgnMngr
 Partial Public Class mailallclients
