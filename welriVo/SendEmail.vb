@@ -16,30 +16,30 @@ Public Class SendEmail
     End Sub
 
     Public Sub SendMessage(ByVal mcMessage As MailMessage)
-        Dim m As New SmtpClient
+        Dim client As New SmtpClient
         Try
-            m.Host = _mcSMTP.SMTP_Server
-            m.Credentials = New System.Net.NetworkCredential(_mcSMTP.LoginID, _mcSMTP.Password)
-            m.Send(mcMessage)
+            client.Host = _mcSMTP.SMTP_Server
+            client.Credentials = New System.Net.NetworkCredential(_mcSMTP.LoginID, _mcSMTP.Password)
+            client.Send(mcMessage)
         Catch ex As Exception
             ' The retry is chosen by matching "again later" in the exception text, so it depends
             ' on the server's wording.
             If InStr(ex.Message, "again later") > 0 Then
                 ' Waits five seconds before the single retry, whose failure reaches the caller.
                 Threading.Thread.Sleep(5000)
-                m.Send(mcMessage)
+                client.Send(mcMessage)
             Else
                 ' Only the message text is carried into the new SmtpException.
                 Throw New SmtpException(ex.Message)
             End If
         Finally
-            m.Dispose()
+            client.Dispose()
         End Try
         
     End Sub
 
     ''' <summary>
-    ''' sets or retreives the class level mailServer
+    ''' sets or retrieves the class level mailServer
     ''' </summary>
     Public Property smtpMailHost() As iVesCnfg.mcAccount
         Get

@@ -21,10 +21,7 @@ Partial Public Class mailallclients
         ' If the data is a file 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim files As String() = CType(e.Data.GetData(DataFormats.FileDrop), String())
-            Dim vFile As String
-
             For i As Integer = 0 To files.Length - 1
-                vFile = files(i)
                 OpenEmailFile(files(i))
                 Exit For
             Next
@@ -55,10 +52,9 @@ Partial Public Class mailallclients
 
         ' The Save button's enabled state serves as the unsaved-changes flag; newsave sets it.
         If btnSave.Enabled() Then
-            Dim sv As String = _mailfile
             ' _mailfile must not be Nothing here or Split throws. Reversing puts the last path
             ' segment first, e.g. "C:\Mail\offer.htm" gives "offer.htm".
-            Dim stringSplit As String() = sv.Split("\"c)
+            Dim stringSplit As String() = _mailfile.Split("\"c)
 
             Array.Reverse(stringSplit)
 
@@ -171,71 +167,71 @@ Partial Public Class mailallclients
         Dim SubMenuItem As ToolStripMenuItem
 
 
-        Dim SubMenuItem2 As New ToolStripMenuItem("Sender's Info")
+        Dim SenderMenuItem As New ToolStripMenuItem("Sender's Info")
 
-        For Each pi As MailTextField In iVes.GetTextField()
-            If pi.Code.Contains("Send_") Then
-                ' A field code such as "{Send_Name}" appears as the menu text "Name"; tsm_Click
-                ' relies on this to find the code again.
-                Dim q As String = pi.Code.Replace("Send_", "")
-                q = q.Replace("{", "")
-                q = q.Replace("}", "")
+        For Each field As MailTextField In iVes.GetTextField()
+            If field.Code.Contains("Send_") Then
+                ' A field code such as "{Send_Name}" appears as the menu text "Name";
+                ' SenderField_Click relies on this to find the code again.
+                Dim caption As String = field.Code.Replace("Send_", "")
+                caption = caption.Replace("{", "")
+                caption = caption.Replace("}", "")
 
-                SubMenuItem = New ToolStripMenuItem(q)
+                SubMenuItem = New ToolStripMenuItem(caption)
 
-                AddHandler SubMenuItem.Click, AddressOf tsm_Click
+                AddHandler SubMenuItem.Click, AddressOf SenderField_Click
 
-                SubMenuItem2.DropDownItems.Add(SubMenuItem)
+                SenderMenuItem.DropDownItems.Add(SubMenuItem)
             End If
         Next
 
-        MenuItem.DropDownItems.Add(SubMenuItem2)
+        MenuItem.DropDownItems.Add(SenderMenuItem)
 
         SubMenuItem = New ToolStripMenuItem("Reciever Info")
-        Dim rcvrName As New ToolStripMenuItem("Name")
-        AddHandler rcvrName.Click, AddressOf rsi_Click
+        Dim receiverItem As New ToolStripMenuItem("Name")
+        AddHandler receiverItem.Click, AddressOf ReceiverField_Click
 
-        SubMenuItem.DropDownItems.Add(rcvrName)
+        SubMenuItem.DropDownItems.Add(receiverItem)
 
-        rcvrName = New ToolStripMenuItem("Email Address")
-        AddHandler rcvrName.Click, AddressOf rsi_Click
-        SubMenuItem.DropDownItems.Add(rcvrName)
+        receiverItem = New ToolStripMenuItem("Email Address")
+        AddHandler receiverItem.Click, AddressOf ReceiverField_Click
+        SubMenuItem.DropDownItems.Add(receiverItem)
 
         MenuItem.DropDownItems.Add(SubMenuItem)
 
         Return MenuItem
     End Function
 
-    Public Sub rsi_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ReceiverField_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim tsm As ToolStripMenuItem = sender
+        Dim item As ToolStripMenuItem = sender
 
-        If tsm Is Nothing Then Exit Sub
+        If item Is Nothing Then Exit Sub
 
         SetUndo()
 
         ' The match is on the caption, so these strings must stay the same as the captions set in
         ' InsertMailTextField.
-        If tsm.Text = "Name" Then
+        If item.Text = "Name" Then
             MailBody.SelectedText = "{Recvr_Name}"
-        ElseIf tsm.Text = "Email Address" Then
+        ElseIf item.Text = "Email Address" Then
             MailBody.SelectedText = "{Recvr_Email}"
         End If
     End Sub
 
-    Public Sub tsm_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub SenderField_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        Dim tsm As ToolStripMenuItem = sender
+        Dim item As ToolStripMenuItem = sender
 
-        If tsm Is Nothing Then Exit Sub
+        If item Is Nothing Then Exit Sub
 
-        Dim tf As List(Of MailTextField) = iVes.GetTextField()
-        For Each mtf As MailTextField In tf
+        Dim fields As List(Of MailTextField) = iVes.GetTextField()
+        For Each field As MailTextField In fields
             ' The field whose code holds "Send_" plus the caption and its closing brace is inserted,
             ' after its own SetUndo call.
-            If mtf.Code.Contains("Send_" & tsm.Text & "}") = True Then
+            If field.Code.Contains("Send_" & item.Text & "}") = True Then
                 SetUndo()
-                MailBody.SelectedText = mtf.Code
+                MailBody.SelectedText = field.Code
             End If
         Next
 

@@ -55,27 +55,27 @@ Partial Public Class mailallclients
     Public Function GetIdName(txt As String) As String
         Dim i As Integer = 0
         Dim idname As String = txt & i
-        Dim ifEx As Boolean = False
+        Dim exists As Boolean = False
         With Me.MailBody
             ' Numbering starts at 1, so the initial txt & 0 is never returned. The search starts
             ' after "<body", or at 0 when there is no body tag. For example, if "Label1" and
             ' "Label2" both occur as quoted values, case-sensitive, the result is "Label3".
             Do
-                Dim jx As Integer = .Text.IndexOf("<body")
-                ifEx = False
+                Dim position As Integer = .Text.IndexOf("<body")
+                exists = False
                 i += 1
                 idname = txt & i
                 Do
                     ' Find returns -1 when there is no match, which ends the inner loop. A match
                     ' at index 0 does not mark the name as taken.
                     ' The quotes bound the name, as ids are written; WholeWord takes only blanks as bounds under Mono.
-                    jx = .Find("""" & idname & """", jx + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
-                    If jx > 0 Then
-                        ifEx = True
+                    position = .Find("""" & idname & """", position + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
+                    If position > 0 Then
+                        exists = True
                         Exit Do
                     End If
-                Loop While jx >= 0
-            Loop While ifEx
+                Loop While position >= 0
+            Loop While exists
         End With
 
         Return idname
@@ -83,18 +83,18 @@ Partial Public Class mailallclients
 
     Public Function IdExist(txt As String) As Boolean
         Dim i As Integer = 0
-        Dim ifEx As Boolean = False
+        Dim exists As Boolean = False
         With Me.MailBody
-            Dim jx As Integer = .Text.IndexOf("<body")
+            Dim position As Integer = .Text.IndexOf("<body")
             Do
-                jx = .Find("""" & txt & """", jx + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
-                If jx > 0 Then
-                    ifEx = True
+                position = .Find("""" & txt & """", position + 1, RichTextBoxFinds.MatchCase Or RichTextBoxFinds.NoHighlight)
+                If position > 0 Then
+                    exists = True
                     Exit Do
                 End If
-            Loop While jx >= 0
+            Loop While position >= 0
         End With
-        Return ifEx
+        Return exists
     End Function
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
@@ -106,27 +106,27 @@ Partial Public Class mailallclients
     End Sub
 
     Public Function SetStyleProperty(styl() As String, pname As String, pvalue As String) As String()
-        Dim sarr() As String
+        Dim nameValue() As String
         Dim i As Integer
-        Dim isS As Boolean
-        isS = False
+        Dim found As Boolean
+        found = False
         For i = 0 To UBound(styl)
-            sarr = styl(i).Split(":")
+            nameValue = styl(i).Split(":")
             ' The name is compared exactly as split, including any surrounding spaces. On no
             ' match, "pname: pvalue" is appended as a new entry.
-            If sarr(0) = pname Then
-                sarr(1) = pvalue
-                styl(i) = sarr(0) & ": " & sarr(1)
-                isS = True
+            If nameValue(0) = pname Then
+                nameValue(1) = pvalue
+                styl(i) = nameValue(0) & ": " & nameValue(1)
+                found = True
                 Exit For
             End If
         Next
 
-        If Not (isS) Then
+        If Not (found) Then
             ' An empty array (UBound -1) becomes a single-entry array here.
             ReDim Preserve styl(UBound(styl) + 1)
             styl.SetValue(pname & ": " & pvalue, UBound(styl))
-            isS = False
+            found = False
         End If
         Return styl
     End Function
@@ -309,38 +309,38 @@ Partial Public Class mailallclients
 
 
     Public Function SetTagProperty(ByVal stp As HTMLTag, pname As String, ByVal nvalue As String) As HTMLTag
-        Dim isS As Boolean = False
+        Dim found As Boolean = False
         For i As Integer = 0 To stp.Property.Count - 1
             If stp.Property(i).Name = pname Then
                 ' An existing property gets its new value wrapped in double quotes, while a new
                 ' property stores nvalue unquoted. Callers write Value verbatim after "=".
                 stp.Property(i).Value = """" & nvalue & """"
-                isS = True
+                found = True
                 Exit For
             End If
         Next
-        If Not (isS) Then
-            Dim tpr As New TagProperty
-            tpr.Name = pname
-            tpr.Value = nvalue
-            stp.Property.Add(tpr)
+        If Not (found) Then
+            Dim newProperty As New TagProperty
+            newProperty.Name = pname
+            newProperty.Value = nvalue
+            stp.Property.Add(newProperty)
         End If
         Return stp
     End Function
 
 
     Public Function GetCssStyleFromTag(seltag As String) As Boolean
-        Dim isS As Boolean = False
+        Dim found As Boolean = False
         Dim selht As HTMLTag = New TagControls().loadTagProperty(seltag)
         For Each cprop As TagProperty In selht.Property
 
             If cprop.Name = "class" Then
                 Me.cssstyles.Text = "." & cprop.Value
-                isS = True
+                found = True
                 Exit For
             End If
         Next
-        If Not (isS) Then
+        If Not (found) Then
             For Each cprop As TagProperty In selht.Property
 
                 If cprop.Name = "id" Then
@@ -350,29 +350,29 @@ Partial Public Class mailallclients
                     For Each itemd As String In Me.cssstyles.Items
                         If itemd.Trim("#") = cprop.Value Then
                             Me.cssstyles.SelectedItem = itemd
-                            isS = True
+                            found = True
                             Exit For
                         End If
                     Next
                 End If
             Next
         End If
-        If Not (isS) Then
+        If Not (found) Then
             For Each itemd As String In Me.cssstyles.Items
                 If itemd.Trim(" ") = selht.TagName Then
                     Me.cssstyles.SelectedItem = itemd
-                    isS = True
+                    found = True
                     Exit For
                 End If
             Next
         End If
 
-        Return isS
+        Return found
 
     End Function
 
     Public Function GetCssStyleFromElement(seltag As HtmlElement) As Boolean
-        Dim fndd As Boolean = False
+        Dim found As Boolean = False
         If Not (seltag Is Nothing) Then
             Dim cssclass As String = ""
             Dim lst As Integer = seltag.OuterHtml.IndexOf(">")
@@ -395,17 +395,17 @@ Partial Public Class mailallclients
             If Not (cssclass Is Nothing) Then
                 If Not (cssclass = "") Then
                     Me.cssstyles.Text = "." & cssclass
-                    fndd = True
+                    found = True
                 End If
             End If
 
-            If Not (fndd) Then
+            If Not (found) Then
                 If Not (seltag.Id Is Nothing) Then
                     If Not (seltag.Id = "") Then
                         For Each itemd As String In Me.cssstyles.Items
                             If itemd.Trim("#") = seltag.Id Then
                                 Me.cssstyles.SelectedItem = itemd
-                                fndd = True
+                                found = True
                                 Exit For
                             End If
                         Next
@@ -413,18 +413,18 @@ Partial Public Class mailallclients
                 End If
             End If
 
-            If Not (fndd) Then
+            If Not (found) Then
                 For Each itemd As String In Me.cssstyles.Items
                     ' The tag name is lower-cased to compare with the list entries.
                     If itemd.Trim(" ") = seltag.TagName.ToLower Then
                         Me.cssstyles.SelectedItem = itemd
-                        fndd = True
+                        found = True
                         Exit For
                     End If
                 Next
             End If
         End If
-        Return fndd
+        Return found
     End Function
 
     Private Sub btnTagProperty_Click(sender As System.Object, e As System.EventArgs) Handles btnTagProperty.Click, PropertyToolStripMenuItem.Click
