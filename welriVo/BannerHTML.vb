@@ -64,10 +64,10 @@ Public Class BannerHTML
                 Dim reader As New StreamReader(responseStream)
                 ' ReadLine returns Nothing at the end of the stream, which ends the loop. Each line
                 ' is one name from the listing.
-                Dim dq As String = reader.ReadLine
-                While dq IsNot Nothing
-                    folderlist.Add(dq)
-                    dq = reader.ReadLine
+                Dim line As String = reader.ReadLine
+                While line IsNot Nothing
+                    folderlist.Add(line)
+                    line = reader.ReadLine
                 End While
                 StatMsg(response.StatusDescription + Environment.NewLine, Color.Blue)
                 reader.Close()

@@ -158,11 +158,9 @@ Public Class CreateNewMail
     End Sub
 
     Private Sub ZoomWebBrowser()
-        Dim zoomPercent As String
         ' Scales the page down for the thumbnail. For example, a 600-pixel-wide template renders
         ' about 138 pixels wide, inside the 161-pixel preview.
-        Dim temp As Double = 23
-        zoomPercent = temp.ToString & "%"
+        Dim zoomPercent As String = "23%"
         ' Appending keeps any body style already in the template. The zoom is applied after every
         ' load, including the empty document.
         WebBrowser1.Document.Body.Style &= ";zoom:" & zoomPercent

@@ -59,20 +59,19 @@ Public Class LinkDialog
     End Property
     Public Function UpdateTagProperties() As List(Of TagProperty)
         ' The anchor's own attributes are kept, and these six are set from the form.
-        Dim src As List(Of TagProperty) = htmtag.Property
-        src = tgcon.SetTagProperty(src, "class", tgclass.Text)
-        src = tgcon.SetTagProperty(src, "id", aID.Text)
-        src = tgcon.SetTagProperty(src, "href", hlinkUrl.Text)
-        src = tgcon.SetTagProperty(src, "target", aTarget.Text)
-        src = tgcon.SetTagProperty(src, "title", titletext.Text)
-        src = tgcon.SetTagProperty(src, "style", tbStyle.Text)
-        Return src
+        Dim properties As List(Of TagProperty) = htmtag.Property
+        properties = tgcon.SetTagProperty(properties, "class", tgclass.Text)
+        properties = tgcon.SetTagProperty(properties, "id", aID.Text)
+        properties = tgcon.SetTagProperty(properties, "href", hlinkUrl.Text)
+        properties = tgcon.SetTagProperty(properties, "target", aTarget.Text)
+        properties = tgcon.SetTagProperty(properties, "title", titletext.Text)
+        properties = tgcon.SetTagProperty(properties, "style", tbStyle.Text)
+        Return properties
     End Function
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         htmtag.Property = UpdateTagProperties()
-        Dim ek As String = tgcon.BuildHtmlTagString(htmtag)
         ' htmlAnchor is set only here, so after Cancel it keeps its earlier value.
-        _htmlanchor = ek
+        _htmlanchor = tgcon.BuildHtmlTagString(htmtag)
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

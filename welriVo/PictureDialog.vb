@@ -6,8 +6,8 @@ Public Class PictureDialog
     Dim tgcon As New HtmlTagSet.TagControls
     Dim tgname As String
     Private Sub PictureDialog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim alls As List(Of HtmlTagSet.CssStyleName) = mailallclients.GetCssClass
-        For Each item As HtmlTagSet.CssStyleName In alls
+        Dim styleNames As List(Of HtmlTagSet.CssStyleName) = mailallclients.GetCssClass
+        For Each item As HtmlTagSet.CssStyleName In styleNames
             ' Count 1 strips only the first dot, so ".thumb" becomes "thumb" and ".a.b" becomes
             ' "a.b".
             imgclass.Items.Add(Replace(item.Name, ".", "", 1, 1))

@@ -5,11 +5,11 @@ Public Class TableDialog
    
     Private Sub TableDialog_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Me.Text = "<table> property"
-        Dim ls As List(Of CssStyleName) = mailallclients.GetCssClass()
-        Dim s As CssStyleName
-        For Each s In ls
+        Dim styleNames As List(Of CssStyleName) = mailallclients.GetCssClass()
+        Dim styleName As CssStyleName
+        For Each styleName In styleNames
             ' Only the first "." is removed, so ".note" is listed as "note".
-            tgclass.Items.Add(Replace(s.Name, ".", "", 1, 1))
+            tgclass.Items.Add(Replace(styleName.Name, ".", "", 1, 1))
         Next
         SplitContainer1.Panel1Collapsed = False
         Me.Height = 244

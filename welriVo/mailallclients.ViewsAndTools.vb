@@ -270,9 +270,9 @@ Partial Public Class mailallclients
 
     Private Sub HTMLViewerToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HTMLViewerToolStripMenuItem.Click
         If btnSave.Enabled Then
-            Dim cb As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
-            If cb = MsgBoxResult.Cancel Then Exit Sub
-            If cb = MsgBoxResult.Yes Then saveMail()
+            Dim answer As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
+            If answer = MsgBoxResult.Cancel Then Exit Sub
+            If answer = MsgBoxResult.Yes Then saveMail()
         End If
 
         appslist.Add(StartNew(New ProcessStartInfo("iVesHTMLViewer.exe", New Uri(_mailfile).AbsoluteUri)))
@@ -287,9 +287,9 @@ Partial Public Class mailallclients
 
     Private Sub InternetExplorerToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles InternetExplorerToolStripMenuItem1.Click
         If btnSave.Enabled Then
-            Dim cb As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
-            If cb = MsgBoxResult.Cancel Then Exit Sub
-            If cb = MsgBoxResult.Yes Then saveMail()
+            Dim answer As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
+            If answer = MsgBoxResult.Cancel Then Exit Sub
+            If answer = MsgBoxResult.Yes Then saveMail()
         End If
         Dim temp As String = Application.StartupPath & "\Temp"
         If Not Directory.Exists(temp) Then Directory.CreateDirectory(temp)
@@ -297,33 +297,33 @@ Partial Public Class mailallclients
 
         Dim procStart As Process = StartNew(New ProcessStartInfo("IExplore.exe", New Uri(temp & "\" & Path.GetFileName(_mailfile)).LocalPath))
         procStart.EnableRaisingEvents = True
-        AddHandler procStart.Exited, AddressOf pc_Exited 'hook up the exited event
+        AddHandler procStart.Exited, AddressOf Preview_Exited 'hook up the exited event
         appslist.Add(procStart)
     End Sub
-    Private Sub pc_Exited(ByVal sender As Object, ByVal e As EventArgs)
-        Dim pc As Process = CType(sender, Process)
-        Dim tempFile As String = pc.StartInfo.Arguments
-        If tempFile = "" Then tempFile = pc.StartInfo.FileName
+    Private Sub Preview_Exited(ByVal sender As Object, ByVal e As EventArgs)
+        Dim preview As Process = CType(sender, Process)
+        Dim tempFile As String = preview.StartInfo.Arguments
+        If tempFile = "" Then tempFile = preview.StartInfo.FileName
         System.IO.File.Delete(tempFile)
     End Sub
 
     Private Sub DefaultBrowserToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DefaultBrowserToolStripMenuItem.Click
         If btnSave.Enabled Then
-            Dim cb As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
-            If cb = MsgBoxResult.Cancel Then Exit Sub
-            If cb = MsgBoxResult.Yes Then saveMail()
+            Dim answer As MsgBoxResult = MsgBox("Save changes to " & Path.GetFileName(_mailfile) & "?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question, "caldaRel Mail Editor")
+            If answer = MsgBoxResult.Cancel Then Exit Sub
+            If answer = MsgBoxResult.Yes Then saveMail()
         End If
         If Not Directory.Exists("Temp") Then Directory.CreateDirectory("Temp")
         File.WriteAllText("Temp\" & Path.GetFileName(_mailfile), iVes.BuildEmail(MailBody.Text))
 
         Dim procStart As Process = StartNew(New ProcessStartInfo(Application.StartupPath & "\Temp\" & Path.GetFileName(_mailfile)))
         procStart.EnableRaisingEvents = True
-        AddHandler procStart.Exited, AddressOf pc_Exited 'hook up the exited event
+        AddHandler procStart.Exited, AddressOf Preview_Exited 'hook up the exited event
     End Sub
 
     Public Function IsMailBodyHtml() As Boolean
-        Dim Str As String = MailBody.Text.Trim(" "c, vbCr, vbCr, vbLf, vbCr).ToLower
-        If Str.StartsWith("<html") And Str.EndsWith("</html>") Then
+        Dim text As String = MailBody.Text.Trim(" "c, vbCr, vbCr, vbLf, vbCr).ToLower
+        If text.StartsWith("<html") And text.EndsWith("</html>") Then
             Return True
         End If
         Return False
