@@ -33,14 +33,14 @@ namespace MailSender
         private CampaignEvent MyCampaign;
         private int requestedCount;
         private string mailbody;
-        private MailCenterList mclist;
+        private MailCenterList mailCenterList;
         private DataTable MailList;
         private AttachmentCollection mcAttachment;
         private bool CancelProcess;
         private string logtext;
         private string AutoMode;
         private Container components;
-        private delegate void AppendTextDelegate(string emlst);
+        private delegate void AppendTextDelegate(string line);
         
 
 
@@ -48,16 +48,16 @@ namespace MailSender
 
 
 
-        private void AppendText(string emlst)
+        private void AppendText(string line)
         {
            
             // DoWork calls this from the worker thread, so the call is marshalled onto the UI
             // thread. Invoke blocks the worker until the line has been appended.
             if (this.outputTextBox.InvokeRequired)
             {
-                AppendTextDelegate d = new AppendTextDelegate(AppendText);
+                AppendTextDelegate appendText = new AppendTextDelegate(AppendText);
                
-                Invoke(d, emlst);
+                Invoke(appendText, line);
             }
             else
             {
@@ -65,19 +65,19 @@ namespace MailSender
                 // Matching is case-sensitive and the first hit wins, so "failed" and "**Completed
                 // List**" must be tested before the bare "**". Lines built as "Sent ok" or "email
                 // Sent ... Failed" match none of these and show in blue.
-                if (emlst.Contains("failed"))
+                if (line.Contains("failed"))
                 {
                     outputTextBox.SelectionColor = Color.Red;
                 }
-                else if (emlst.Contains("email sent"))
+                else if (line.Contains("email sent"))
                 {
                     outputTextBox.SelectionColor = Color.Black;
                 }
-                else if (emlst.Contains("**Completed List**"))
+                else if (line.Contains("**Completed List**"))
                 {
                     outputTextBox.SelectionColor = Color.Green;
                 }
-                else if (emlst.Contains("**"))
+                else if (line.Contains("**"))
                 {
                     outputTextBox.SelectionColor = Color.Red;
                 }
@@ -87,7 +87,7 @@ namespace MailSender
                 }
                 
 
-                this.outputTextBox.AppendText(emlst + Environment.NewLine);
+                this.outputTextBox.AppendText(line + Environment.NewLine);
             }
         }
         
@@ -108,7 +108,7 @@ namespace MailSender
                 this.InitializeComponent();
                 this.Text = "caldaRel Mail Sender " + cmpevent;
                 MyCampaign = new CampaignEvent(cmpname, cmpevent);
-                mclist = new MailCenterList();
+                mailCenterList = new MailCenterList();
 
                 if (!File.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList))
                 {
@@ -117,7 +117,7 @@ namespace MailSender
                     return;
                 }
 
-                MailList = mclist.GetRawList(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList);
+                MailList = mailCenterList.GetRawList(Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\MailList\" + MyCampaign.MailList);
 
                 this.mailbody = Environment.GetFolderPath(Environment.SpecialFolder.Personal) + @"\CaldarelMailer\Campaigns\Emails\" + MyCampaign.EmailFile;
 
