@@ -150,9 +150,9 @@ namespace MailSender
                 requestedCount = MailList.Rows.Count;
 
 
-                    client = new SmtpClient(MyCampaign.MailServer.SMTP_Server);
-                    client.Port = MyCampaign.MailServer.Port;
                     mcAccount account = MyCampaign.MailServer;
+                    client = new SmtpClient(account.SMTP_Server);
+                    client.Port = account.Port;
                     client.Credentials = new NetworkCredential(account.LoginID, account.Password);
 
                     client.SendCompleted += new SendCompletedEventHandler(this.SendCompletedCallback);
